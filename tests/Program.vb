@@ -1,0 +1,50 @@
+''' <summary>
+''' Starts the program as a user does: Form4 on a new data file made with 新規作成.
+''' </summary>
+Friend Module Program
+
+    ''' <summary>
+    ''' Resets the screen flags to their values at program start and returns Form4 with a new data
+    ''' file chosen.
+    ''' </summary>
+    Function Start() As CYBEVO.Form4
+        CYBEVO.NEWF = 0
+        CYBEVO.NEW2 = 0
+        Dim menu As New CYBEVO.Form4
+        menu.Show()
+        Dim folder = Path.Combine(Path.GetTempPath(), "cybevo-tests")
+        Directory.CreateDirectory(folder)
+        menu.SaveFileDialog1.FileName = Path.Combine(folder, Guid.NewGuid().ToString("N") & ".dat")
+        Using New Dialogs("")
+            menu.Button401.PerformClick()
+        End Using
+        Return menu
+    End Function
+
+    ''' <summary>Reads one numeric record of the data file.</summary>
+    Function Record(ByVal number As Integer) As Double
+        Dim value As Double
+        Dim n = FreeFile()
+        FileOpen(n, CYBEVO.savefile, OpenMode.Random)
+        FileGet(n, value, number)
+        FileClose(n)
+        Return value
+    End Function
+
+    ''' <summary>Reads one text record of the data file.</summary>
+    Function RecordText(ByVal number As Integer) As String
+        Dim value As String = ""
+        Dim n = FreeFile()
+        FileOpen(n, CYBEVO.savefile, OpenMode.Random)
+        FileGet(n, value, number)
+        FileClose(n)
+        Return value
+    End Function
+
+    ''' <summary>Shows a form as Form4 does, so that its Load runs.</summary>
+    Function Opened(Of T As {Form, New})() As T
+        Dim f As New T
+        f.Show()
+        Return f
+    End Function
+End Module
