@@ -4,12 +4,18 @@
 Friend Module Program
 
     ''' <summary>
-    ''' Resets the screen flags to their values at program start and returns Form4 with a new data
-    ''' file chosen.
+    ''' Sets the shared globals back to their values at program start and returns Form4 with a new
+    ''' data file chosen.
     ''' </summary>
     Function Start() As CYBEVO.Form4
-        CYBEVO.NEWF = 0
-        CYBEVO.NEW2 = 0
+        For Each field In GetType(CYBEVO.Form4).Assembly.GetType("CYBEVO.Module1").GetFields()
+            If field.FieldType.IsArray Then
+                Dim values = CType(field.GetValue(Nothing), Array)
+                Array.Clear(values, 0, values.Length)
+            Else
+                field.SetValue(Nothing, Nothing)
+            End If
+        Next
         Dim menu As New CYBEVO.Form4
         menu.Show()
         Dim folder = Path.Combine(Path.GetTempPath(), "cybevo-tests")
