@@ -85,6 +85,7 @@ Partial Public Class Form11
             FileGet(filenum, D(I), J)
         Next I
 
+        FileGet(filenum, C(0), 38) '締切り状態
         FileGet(filenum, TEKIYOU, 77)
         FileGet(filenum, SANTEI, 80)
         FileGet(filenum, EIKYO, 81)
@@ -112,7 +113,7 @@ Partial Public Class Form11
         RS = System.IO.Directory.GetCurrentDirectory        '現在のパス取得
         ' The bitmap is found through the current directory, not the program's folder.
         ' Image.FromFile throws if the file is missing.
-        GRAPPATH12 = RS & "\Fig-TYPE15.BMP"
+        GRAPPATH12 = IO.Path.Combine(RS, "Fig-TYPE15.BMP")
         '###########################################################
 
         '################ 透水係数単位のチェック ##################

@@ -89,7 +89,7 @@ Public Class Form7
         Dim path1 As String
         path1 = IO.Directory.GetCurrentDirectory '現在のディレクトリパス
 
-        GRAPPATH12 = path1 & "\Fig-TYPE11.BMP"
+        GRAPPATH12 = IO.Path.Combine(path1, "Fig-TYPE11.BMP")
 
         '使用材料入力 B列
         If C(0) = 1 Then

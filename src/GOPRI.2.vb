@@ -12,24 +12,24 @@ Partial Public Class GOPRI
 
         ' The figure paths follow the working directory at load time, not the program folder.
         Dim CURDIR As String = System.IO.Directory.GetCurrentDirectory()
-        GRAPPATH1 = CURDIR & "\Fig-TYPE1.BMP"
-        GRAPPATH2 = CURDIR & "\Fig-TYPE2.BMP"
-        GRAPPATH3 = CURDIR & "\Fig-TYPE3.BMP"
-        GRAPPATH4 = CURDIR & "\Fig-TYPE4.BMP"
-        GRAPPATH5 = CURDIR & "\Fig-TYPE5.BMP"
-        GRAPPATH6 = CURDIR & "\Fig-TYPE6.BMP"
-        GRAPPATH7 = CURDIR & "\Fig-TYPE7.BMP"
-        GRAPPATH8 = CURDIR & "\Fig-TYPE8.BMP"
-        GRAPPATH9 = CURDIR & "\Fig-TYPE9.BMP"
-        GRAPPATH10 = CURDIR & "\Fig-TYPE10.BMP"
-        GRAPPATH11 = CURDIR & "\Fig-TYPE11.BMP"
-        GRAPPATH12 = CURDIR & "\Fig-TYPE12.BMP"
-        GRAPPATH13 = CURDIR & "\Fig-TYPE13.BMP"
-        GRAPPATH14 = CURDIR & "\Fig-TYPE14.BMP"
-        GRAPPATH15 = CURDIR & "\Fig-TYPE15.BMP"
-        GRAPPATH16 = CURDIR & "\Fig-Casagrande.BMP"
-        GRAPPATH17 = CURDIR & "\Fig-Casagrande_C.BMP"
-        GRAPPATH18 = CURDIR & "\Fig-Casagrande2.BMP"
+        GRAPPATH1 = Path.Combine(CURDIR, "Fig-TYPE1.BMP")
+        GRAPPATH2 = Path.Combine(CURDIR, "Fig-TYPE2.BMP")
+        GRAPPATH3 = Path.Combine(CURDIR, "Fig-TYPE3.BMP")
+        GRAPPATH4 = Path.Combine(CURDIR, "Fig-TYPE4.BMP")
+        GRAPPATH5 = Path.Combine(CURDIR, "Fig-TYPE5.BMP")
+        GRAPPATH6 = Path.Combine(CURDIR, "Fig-TYPE6.BMP")
+        GRAPPATH7 = Path.Combine(CURDIR, "Fig-TYPE7.BMP")
+        GRAPPATH8 = Path.Combine(CURDIR, "Fig-TYPE8.BMP")
+        GRAPPATH9 = Path.Combine(CURDIR, "Fig-TYPE9.BMP")
+        GRAPPATH10 = Path.Combine(CURDIR, "Fig-TYPE10.BMP")
+        GRAPPATH11 = Path.Combine(CURDIR, "Fig-TYPE11.BMP")
+        GRAPPATH12 = Path.Combine(CURDIR, "Fig-TYPE12.BMP")
+        GRAPPATH13 = Path.Combine(CURDIR, "Fig-TYPE13.BMP")
+        GRAPPATH14 = Path.Combine(CURDIR, "Fig-TYPE14.BMP")
+        GRAPPATH15 = Path.Combine(CURDIR, "Fig-TYPE15.BMP")
+        GRAPPATH16 = Path.Combine(CURDIR, "Fig-Casagrande.BMP")
+        GRAPPATH17 = Path.Combine(CURDIR, "Fig-Casagrande_C.BMP")
+        GRAPPATH18 = Path.Combine(CURDIR, "Fig-Casagrande2.BMP")
 
         filenum = FreeFile()
         ' The record numbers below define the file layout. Every value must be read from the same

@@ -29,6 +29,18 @@ Public Class EmbankmentTests
         Assert.Equal(9999, CYBEVO.NEW4)
     End Sub
 
+    <Fact>
+    Public Sub Form7ShowsTheSavedConditionWithItsFigure()
+        Start().Close()
+        SaveBasicData(2)
+        Reopen().Close()
+        Dim form = Opened(Of CYBEVO.Form7)()
+        Assert.True(form.Radio402.Checked)
+        Assert.Equal(New Size(500, 194), form.PictureBox401.Image.Size)
+        Assert.Equal(13, CYBEVO.TEKIYOU)
+        form.Close()
+    End Sub
+
     Private Shared Function DimensionsForm() As CYBEVO.Form5
         Start().Close()
         SaveBasicData(3)

@@ -23,8 +23,7 @@ Public Class Form2Tests
         Assert.Equal(4, Record(90))
         Assert.Equal(0.6, Record(91))
 
-        Array.Clear(CYBEVO.D, 0, CYBEVO.D.Length)
-        CYBEVO.SANTEI = 0 : CYBEVO.YAITA = 0 : CYBEVO.OBI = 0 : CYBEVO.KANNYU = 0 : CYBEVO.TOUSUI = 0
+        Reopen().Close()
         form = Opened(Of CYBEVO.Form2)()
         Assert.Equal("第1工区", form.TextBox201.Text)
         Assert.True(form.Radio205.Checked)

@@ -4,10 +4,32 @@
 Friend Module Program
 
     ''' <summary>
-    ''' Sets the shared globals back to their values at program start and returns Form4 with a new
-    ''' data file chosen.
+    ''' Starts the program anew (the shared globals as at program start) and returns Form4 with a
+    ''' new data file chosen with 新規作成.
     ''' </summary>
     Function Start() As CYBEVO.Form4
+        Dim menu = Launch()
+        Dim folder = Path.Combine(Path.GetTempPath(), "cybevo-tests")
+        Directory.CreateDirectory(folder)
+        menu.SaveFileDialog1.FileName = Path.Combine(folder, Guid.NewGuid().ToString("N") & ".dat")
+        Using New Dialogs("")
+            menu.Button401.PerformClick()
+        End Using
+        Return menu
+    End Function
+
+    ''' <summary>Starts the program anew and opens the current data file with 開く.</summary>
+    Function Reopen() As CYBEVO.Form4
+        Dim file = CYBEVO.savefile
+        Dim menu = Launch()
+        menu.OpenFileDialog1.FileName = file
+        Using New Dialogs("")
+            menu.Button402.PerformClick()
+        End Using
+        Return menu
+    End Function
+
+    Private Function Launch() As CYBEVO.Form4
         For Each field In GetType(CYBEVO.Form4).Assembly.GetType("CYBEVO.Module1").GetFields()
             If field.FieldType.IsArray Then
                 Dim values = CType(field.GetValue(Nothing), Array)
@@ -18,12 +40,6 @@ Friend Module Program
         Next
         Dim menu As New CYBEVO.Form4
         menu.Show()
-        Dim folder = Path.Combine(Path.GetTempPath(), "cybevo-tests")
-        Directory.CreateDirectory(folder)
-        menu.SaveFileDialog1.FileName = Path.Combine(folder, Guid.NewGuid().ToString("N") & ".dat")
-        Using New Dialogs("")
-            menu.Button401.PerformClick()
-        End Using
         Return menu
     End Function
 
@@ -36,6 +52,14 @@ Friend Module Program
         FileClose(n)
         Return value
     End Function
+
+    ''' <summary>Writes one numeric record of the data file.</summary>
+    Sub Store(ByVal number As Integer, ByVal value As Double)
+        Dim n = FreeFile()
+        FileOpen(n, CYBEVO.savefile, OpenMode.Random)
+        FilePut(n, value, number)
+        FileClose(n)
+    End Sub
 
     ''' <summary>Reads one text record of the data file.</summary>
     Function RecordText(ByVal number As Integer) As String

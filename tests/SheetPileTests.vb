@@ -25,6 +25,18 @@ Public Class SheetPileTests
         Assert.Equal(60, Record(91))
     End Sub
 
+    <Fact>
+    Public Sub Form11ShowsTheSavedChoiceWithItsFigure()
+        Start().Close()
+        SaveBasicData(True)
+        Reopen().Close()
+        Dim form = Opened(Of CYBEVO.Form11)()
+        Assert.True(form.Radio402.Checked)
+        Assert.Equal(New Size(379, 283), form.PictureBox401.Image.Size)
+        Assert.Equal(16, CYBEVO.TEKIYOU)
+        form.Close()
+    End Sub
+
     Private Shared Function DimensionsForm() As CYBEVO.Form6
         Start().Close()
         SaveBasicData(True)
