@@ -2,6 +2,8 @@ Partial Public Class GOPRI
     Inherits System.Windows.Forms.Form
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        ' Mono's preview leaves its own print controller on a document it has shown.
+        For Each PAGE As Printing.PrintDocument In {PrintDocument1, PrintDocument2, PrintDocument3, PrintDocument5, PrintDocument6, PrintDocument7, PrintDocument19, PrintDocument23} : PAGE.PrintController = New Printing.StandardPrintController : Next
         If OBI = 0 Or OBI = 1 Then
             ' The chosen page number minus one picks the page; which document prints at each
             ' position depends on OBI and C(0). A value past the last case matches nothing, so
@@ -207,6 +209,8 @@ Partial Public Class GOPRI
         End If
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' Mono's preview leaves its own print controller on a document it has shown.
+        For Each PAGE As Printing.PrintDocument In {PrintDocument1, PrintDocument2, PrintDocument3, PrintDocument5, PrintDocument6, PrintDocument7, PrintDocument19, PrintDocument23} : PAGE.PrintController = New Printing.StandardPrintController : Next
         Try
             BPNON = 1
             PrintDocument1.Print()
