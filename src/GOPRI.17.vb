@@ -361,6 +361,8 @@ Partial Public Class GOPRI
         Try
             FontDialogA.ShowEffects = True
             FontDialogA.ShowDialog()
+            ' Mono disposes the font it handed out before, so FONTA takes the new one here.
+            FONTA = FontDialogA.Font
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

@@ -8,6 +8,8 @@ Partial Public Class GOPRI
         Try
             FontDialogB.ShowEffects = True
             FontDialogB.ShowDialog()
+            ' Mono disposes the font it handed out before, so FONTB takes the new one here.
+            FONTB = FontDialogB.Font
 
         Catch err As Exception
             System.Windows.Forms.MessageBox.Show(err.Message)
@@ -27,6 +29,8 @@ Partial Public Class GOPRI
         Try
             FontDialogC.ShowEffects = True
             FontDialogC.ShowDialog()
+            ' Mono disposes the font it handed out before, so FONTC takes the new one here.
+            FONTC = FontDialogC.Font
 
         Catch err As Exception
             System.Windows.Forms.MessageBox.Show(err.Message)

@@ -3,8 +3,8 @@
 ''' <summary>
 ''' Answers, in order, the modal boxes that the code under test opens (MsgBox, InputBox, file
 ''' dialogs), as a user would, and keeps the text of each box it answered. An answer is a
-''' DialogResult, or text typed into the box's text field before its default button is pressed
-''' ("" presses it as it is). A box with no answer left is cancelled and noted as unexpected.
+''' DialogResult, or text chosen in the box's list or typed into its text field before its
+''' default button is pressed ("" presses it as it is). A box with no answer left is cancelled and noted as unexpected.
 ''' </summary>
 Friend Class Dialogs
     Implements IDisposable
@@ -34,7 +34,12 @@ Friend Class Dialogs
             box.DialogResult = CType(Answers.Dequeue(), DialogResult)
         Else
             Dim typed = CStr(Answers.Dequeue())
-            If typed <> "" Then box.Controls.OfType(Of TextBox)().First().Text = typed
+            Dim list = box.Controls.OfType(Of ListBox)().FirstOrDefault(Function(l) l.Items.Contains(typed))
+            If list IsNot Nothing Then
+                list.SelectedItem = typed
+            ElseIf typed <> "" Then
+                box.Controls.OfType(Of TextBox)().First().Text = typed
+            End If
             CType(box.AcceptButton, Button).PerformClick()
         End If
     End Sub

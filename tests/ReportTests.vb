@@ -167,6 +167,21 @@ Public Class ReportTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DateFontChosenOnALaterPageDrawsThere()
+        EmbankmentCase(2)
+        Using report As New CYBEVO.GOPRI
+            Render(report.PrintDocument1)
+            report.CheckBoxA.Checked = True
+            report.NumericUpDown1.Value = 2
+            Using New Dialogs("12")
+                report.ButtonFA.PerformClick()
+            End Using
+            Assert.Equal(12.0F, report.FontDialogA.Font.Size)
+            Render(report.PrintDocument5)
+        End Using
+    End Sub
+
     Private Shared Function Pixels(ByVal page As Bitmap) As Integer
         Dim dark = 0
         For x = 0 To page.Width - 1 Step 2
