@@ -2,7 +2,7 @@
 Public Class EmbankmentTests
 
     ''' <summary>Form7's OK on a new file, for the given condition (Radio401, Radio402, RadioButton1).</summary>
-    Private Shared Sub SaveBasicData(ByVal condition As Integer)
+    Friend Shared Sub SaveBasicData(ByVal condition As Integer)
         Dim form = Opened(Of CYBEVO.Form7)()
         form.TextBox201.Text = "堤防工事"
         form.GroupBox401.Controls.OfType(Of RadioButton)().Single(Function(r) r.Name = {"", "Radio401", "Radio402", "RadioButton1"}(condition)).Checked = True

@@ -29,11 +29,7 @@ Public Class ReportTests
     ''' <summary>An embankment case file: Form7 with the condition, Form5 with sizes, then Form13.</summary>
     Private Shared Sub EmbankmentCase(ByVal condition As Integer)
         Start().Close()
-        Dim basic = Opened(Of CYBEVO.Form7)()
-        basic.GroupBox401.Controls.OfType(Of RadioButton)().Single(Function(r) r.Name = {"", "Radio401", "Radio402", "RadioButton1"}(condition)).Checked = True
-        Using New Dialogs(DialogResult.Yes)
-            basic.Button401.PerformClick()
-        End Using
+        EmbankmentTests.SaveBasicData(condition)
         Dim sizes = Opened(Of CYBEVO.Form5)()
         For Each entry In {sizes.TextBox401, sizes.TextBox403, sizes.TextBox404, sizes.TextBox405, sizes.TextBox21, sizes.TextBox406, sizes.TextBox407, sizes.TextBox408, sizes.TextBox409, sizes.TextBox410}
             If Not entry.ReadOnly Then entry.Text = "1"
@@ -47,11 +43,7 @@ Public Class ReportTests
     ''' <summary>A sheet-pile case file: Form11 (2重締切り), Form6 with sizes, then Form13.</summary>
     Private Shared Sub SheetPileCase()
         Start().Close()
-        Dim basic = Opened(Of CYBEVO.Form11)()
-        basic.Radio402.Checked = True
-        Using New Dialogs(DialogResult.Yes)
-            basic.Button401.PerformClick()
-        End Using
+        SheetPileTests.SaveBasicData(True)
         Dim sizes = Opened(Of CYBEVO.Form6)()
         For Each entry In {sizes.TextBox401, sizes.TextBox402, sizes.TextBox403, sizes.TextBox404, sizes.TextBox405, sizes.TextBox21, sizes.TextBox408, sizes.TextBox410}
             entry.Text = "1"

@@ -1,7 +1,7 @@
 ''' <summary>矢板締切り: Form11 (基本データ) and Form6 (寸法・地層データ).</summary>
 Public Class SheetPileTests
 
-    Private Shared Sub SaveBasicData(ByVal doubleWall As Boolean)
+    Friend Shared Sub SaveBasicData(ByVal doubleWall As Boolean)
         Dim form = Opened(Of CYBEVO.Form11)()
         form.TextBox201.Text = "矢板工事"
         If doubleWall Then form.Radio402.Checked = True Else form.Radio401.Checked = True
