@@ -1,7 +1,7 @@
 ''' <summary>
 ''' 入出力選択画面: the start of the program. A data file is chosen first (new or existing), then
-''' each input form opens modally on that file, and the report modeless. A modal form is disposed when it
-''' closes, so that no finalizer disposes it later on another thread.
+''' each input form opens modally on that file, and the report modeless. A modal form is disposed
+''' when it closes, so that no finalizer disposes it later on another thread.
 ''' </summary>
 Public Class Form4
 
