@@ -41,9 +41,10 @@ Public Class EmbankmentTests
         form.Close()
     End Sub
 
-    Private Shared Function DimensionsForm() As CYBEVO.Form5
+    ''' <summary>Form5 on a new file after Form7's OK for the condition, its sizes entered.</summary>
+    Friend Shared Function DimensionsForm(Optional ByVal condition As Integer = 3) As CYBEVO.Form5
         Start().Close()
-        SaveBasicData(3)
+        SaveBasicData(condition)
         Dim form = Opened(Of CYBEVO.Form5)()
         form.TextBox401.Text = "3"
         form.TextBox403.Text = "2"

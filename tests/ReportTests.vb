@@ -28,12 +28,7 @@ Public Class ReportTests
 
     ''' <summary>An embankment case file: Form7 with the condition, Form5 with sizes, then Form13.</summary>
     Private Shared Sub EmbankmentCase(ByVal condition As Integer)
-        Start().Close()
-        EmbankmentTests.SaveBasicData(condition)
-        Dim sizes = Opened(Of CYBEVO.Form5)()
-        For Each entry In {sizes.TextBox401, sizes.TextBox403, sizes.TextBox404, sizes.TextBox405, sizes.TextBox21, sizes.TextBox406, sizes.TextBox407, sizes.TextBox408, sizes.TextBox409, sizes.TextBox410}
-            If Not entry.ReadOnly Then entry.Text = "1"
-        Next
+        Dim sizes = EmbankmentTests.DimensionsForm(condition)
         Using New Dialogs(DialogResult.Yes)
             sizes.Button401.PerformClick()
         End Using
@@ -42,12 +37,7 @@ Public Class ReportTests
 
     ''' <summary>A sheet-pile case file: Form11 (2重締切り), Form6 with sizes, then Form13.</summary>
     Private Shared Sub SheetPileCase()
-        Start().Close()
-        SheetPileTests.SaveBasicData(True)
-        Dim sizes = Opened(Of CYBEVO.Form6)()
-        For Each entry In {sizes.TextBox401, sizes.TextBox402, sizes.TextBox403, sizes.TextBox404, sizes.TextBox405, sizes.TextBox21, sizes.TextBox408, sizes.TextBox410}
-            entry.Text = "1"
-        Next
+        Dim sizes = SheetPileTests.DimensionsForm()
         Using New Dialogs(DialogResult.Yes)
             sizes.Button401.PerformClick()
         End Using
@@ -57,8 +47,9 @@ Public Class ReportTests
     Private Shared Sub SelectPump()
         Dim pump = Opened(Of CYBEVO.Form13)()
         pump.ComboBox1301.SelectedIndex = 2
-        Using New Dialogs("2", DialogResult.OK, DialogResult.OK, DialogResult.Yes)
+        Using box As New Dialogs("2", DialogResult.OK, DialogResult.Yes)
             pump.Button1303.PerformClick()
+            Assert.Equal(0, box.Unanswered)
         End Using
         pump.Close()
     End Sub

@@ -37,7 +37,7 @@ Public Class SheetPileTests
         form.Close()
     End Sub
 
-    Private Shared Function DimensionsForm() As CYBEVO.Form6
+    Friend Shared Function DimensionsForm() As CYBEVO.Form6
         Start().Close()
         SaveBasicData(True)
         Dim form = Opened(Of CYBEVO.Form6)()
