@@ -37,6 +37,7 @@ Public Class Form13
         FileGet(filenum, U(23), 257)
         FileGet(filenum, U(24), 258)
 
+        FileGet(filenum, C(0), 38) '締切り状態
         FileGet(filenum, OBI, 86)
         ' OBI selects the seepage case, and the same value chooses which required discharge is
         ' compared later.
@@ -80,6 +81,7 @@ Public Class Form13
         Else
             Dim H As New Form13
             H.ShowDialog()
+            H.Dispose()
             TextBoxCls()
         End If
     End Sub
@@ -225,6 +227,7 @@ Public Class Form13
                 Me.Close()
                 H = New Form13
                 H.ShowDialog()
+                H.Dispose()
                 Exit Sub
             End If
         Loop

@@ -14,6 +14,7 @@ Public Class Form4
         IO.File.WriteAllBytes(savefile, New Byte(1740 * 128 - 1) {})
         '新規作成は999
         NEW4 = 999
+        NEW2 = 0
         GroupBox402.Enabled = True
     End Sub
 
@@ -23,6 +24,7 @@ Public Class Form4
         savefile = OpenFileDialog1.FileName
         '開くは9999
         NEW4 = 9999
+        NEW2 = 0
         GroupBox402.Enabled = True
     End Sub
 

@@ -64,6 +64,7 @@ Public Class Form5
                     Me.DialogResult = Windows.Forms.DialogResult.OK
                     F2 = New Form2
                     F2.ShowDialog()
+                    F2.Dispose()
                     GoTo 445
                 End If
             End If

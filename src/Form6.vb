@@ -38,6 +38,7 @@ Public Class Form6
                 Me.DialogResult = DialogResult.OK
                 Dim Page As New Form2()
                 Page.ShowDialog()
+                Page.Dispose()
                 Exit Sub
             End If
         End If

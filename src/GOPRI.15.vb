@@ -125,7 +125,6 @@ Partial Public Class GOPRI
             ' it sits 28 below PLANY.
             .DrawString("図－2.1.1　仮想井戸", FONTAP, Brushes.Black, PLANX + (PLANX1 - 8) / 2, PLANY + 28, stringFormat01)
             '------------------------------------------------------------
-            .Dispose()
         End With
     End Sub
 	

@@ -49,4 +49,28 @@ Public Class Form2Tests
         Assert.Equal(999, CYBEVO.NEW2)
         form.Close()
     End Sub
+
+    <Fact>
+    Public Sub Form2OpenedForMissingBasicDataIsDisposedOnceClosed()
+        Start().Close()
+        ' Form5 and Form6 open Form2 modally while they load; the user leaves it with キャンセル → いいえ.
+        Dim shown As New List(Of CYBEVO.Form2)
+        Using cancel As New Timer With {.Interval = 50}
+            AddHandler cancel.Tick, Sub()
+                                        Dim page = Application.OpenForms.OfType(Of CYBEVO.Form2)().FirstOrDefault(Function(f) f.Modal AndAlso Not shown.Contains(f))
+                                        If page Is Nothing Then Exit Sub
+                                        shown.Add(page)
+                                        page.Button202.PerformClick()
+                                    End Sub
+            cancel.Start()
+            Using box As New Dialogs(DialogResult.OK, DialogResult.No, DialogResult.OK, DialogResult.No)
+                Opened(Of CYBEVO.Form5)().Close()
+                Opened(Of CYBEVO.Form6)().Close()
+                Assert.Equal({"基本データが未入力です", "データ再入力", "基本データが未入力です", "データ再入力"}, box.Messages)
+            End Using
+        End Using
+        ' One left to its finalizer ends the program later.
+        Assert.Equal(2, shown.Count)
+        Assert.All(shown, Sub(page) Assert.True(page.IsDisposed))
+    End Sub
 End Class

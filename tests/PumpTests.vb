@@ -34,4 +34,14 @@ Public Class PumpTests
         Assert.Equal(0.4, Record(83), 6)
         form.Close()
     End Sub
+
+    <Fact>
+    Public Sub SheetPileFileIsHeadedByItsWallsInANewRun()
+        Start().Close()
+        SheetPileTests.SaveBasicData(True)
+        Reopen().Close()
+        Dim form = Opened(Of CYBEVO.Form13)()
+        Assert.Equal("２重矢板締切り浸透排水", form.GroupBox1301.Text)
+        form.Close()
+    End Sub
 End Class

@@ -218,21 +218,41 @@ Public Class ReportTests
         End Using
     End Sub
 
+    Private Shared ReadOnly Printed As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+
+    ''' <summary>The number of PDFs in the printer stand-in's folder once it has the expected count or 60 s have passed.</summary>
+    Private Shared Function PrintedFiles(ByVal expected As Integer) As Integer
+        Dim until = Now.AddSeconds(60)
+        While PrintedFiles() < expected AndAlso Now < until
+            Threading.Thread.Sleep(200)
+        End While
+        Return PrintedFiles()
+    End Function
+
+    Private Shared Function PrintedFiles() As Integer
+        Return If(Directory.Exists(Printed), Directory.GetFiles(Printed).Length, 0)
+    End Function
+
     <Fact>
     Public Sub PreviewedPageIsPrinted()
         WellCase(1)
-        Dim folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim before = If(Directory.Exists(folder), Directory.GetFiles(folder).Length, 0)
+        Dim before = PrintedFiles()
         Using report As New CYBEVO.GOPRI
             Render(report.PrintDocument1)
             report.NumericUpDown1.Value = 2
             Render(report.PrintDocument23)
             report.Button4.PerformClick()
         End Using
-        Dim until = Now.AddSeconds(30)
-        While (Not Directory.Exists(folder) OrElse Directory.GetFiles(folder).Length = before) AndAlso Now < until
-            Threading.Thread.Sleep(200)
-        End While
-        Assert.Equal(before + 1, Directory.GetFiles(folder).Length)
+        Assert.Equal(before + 1, PrintedFiles(before + 1))
+    End Sub
+
+    <Fact>
+    Public Sub WellCaseIsPrintedPageByPage()
+        WellCase(0)
+        Dim before = PrintedFiles()
+        Using report As New CYBEVO.GOPRI
+            report.Button1.PerformClick()
+        End Using
+        Assert.Equal(before + 6, PrintedFiles(before + 6))
     End Sub
 End Class

@@ -24,4 +24,38 @@ Public Class StartTests
         Assert.False(menu.GroupBox402.Enabled)
         menu.Close()
     End Sub
+
+    <Fact>
+    Public Sub ChosenFileDoesNotKeepThePreviousFilesBasicDataState()
+        Dim menu = Start()
+        Dim first = CYBEVO.savefile
+        Dim form = Opened(Of CYBEVO.Form2)()
+        form.TextBox201.Text = "第1工区"
+        form.Button201.PerformClick()
+
+        ' A second 新規作成 in the same run: its basic data is not entered yet.
+        menu.SaveFileDialog1.FileName = first & ".2"
+        Using New Dialogs("")
+            menu.Button401.PerformClick()
+        End Using
+        Using box As New Dialogs(DialogResult.Cancel)
+            Opened(Of CYBEVO.Form5)().Close()
+            Assert.Equal({"基本データが未入力です"}, box.Messages)
+        End Using
+
+        ' Form2's キャンセル → はい, then 開く of the first file: Form2 reads that file.
+        form = Opened(Of CYBEVO.Form2)()
+        Using New Dialogs(DialogResult.Yes)
+            form.Button202.PerformClick()
+        End Using
+        form.Close()
+        menu.OpenFileDialog1.FileName = first
+        Using New Dialogs("")
+            menu.Button402.PerformClick()
+        End Using
+        form = Opened(Of CYBEVO.Form2)()
+        Assert.Equal("第1工区", form.TextBox201.Text)
+        form.Close()
+        menu.Close()
+    End Sub
 End Class
