@@ -11,10 +11,7 @@ Friend Module Program
         Dim menu = Launch()
         Dim folder = Path.Combine(Path.GetTempPath(), "cybevo-tests")
         Directory.CreateDirectory(folder)
-        menu.SaveFileDialog1.FileName = Path.Combine(folder, Guid.NewGuid().ToString("N") & ".dat")
-        Using New Dialogs("")
-            menu.Button401.PerformClick()
-        End Using
+        NewFile(menu, Path.Combine(folder, Guid.NewGuid().ToString("N") & ".dat"))
         Return menu
     End Function
 
@@ -22,12 +19,25 @@ Friend Module Program
     Function Reopen() As CYBEVO.Form4
         Dim file = CYBEVO.savefile
         Dim menu = Launch()
+        OpenFile(menu, file)
+        Return menu
+    End Function
+
+    ''' <summary>新規作成 in Form4, the file name typed into its dialog.</summary>
+    Sub NewFile(ByVal menu As CYBEVO.Form4, ByVal file As String)
+        menu.SaveFileDialog1.FileName = file
+        Using New Dialogs("")
+            menu.Button401.PerformClick()
+        End Using
+    End Sub
+
+    ''' <summary>開く in Form4, the file chosen in its dialog.</summary>
+    Sub OpenFile(ByVal menu As CYBEVO.Form4, ByVal file As String)
         menu.OpenFileDialog1.FileName = file
         Using New Dialogs("")
             menu.Button402.PerformClick()
         End Using
-        Return menu
-    End Function
+    End Sub
 
     Private Function Launch() As CYBEVO.Form4
         For Each field In GetType(CYBEVO.Form4).Assembly.GetType("CYBEVO.Module1").GetFields()

@@ -34,10 +34,7 @@ Public Class StartTests
         form.Button201.PerformClick()
 
         ' A second 新規作成 in the same run: its basic data is not entered yet.
-        menu.SaveFileDialog1.FileName = first & ".2"
-        Using New Dialogs("")
-            menu.Button401.PerformClick()
-        End Using
+        NewFile(menu, first & ".2")
         Using box As New Dialogs(DialogResult.Cancel)
             Opened(Of CYBEVO.Form5)().Close()
             Assert.Equal({"基本データが未入力です"}, box.Messages)
@@ -49,10 +46,7 @@ Public Class StartTests
             form.Button202.PerformClick()
         End Using
         form.Close()
-        menu.OpenFileDialog1.FileName = first
-        Using New Dialogs("")
-            menu.Button402.PerformClick()
-        End Using
+        OpenFile(menu, first)
         form = Opened(Of CYBEVO.Form2)()
         Assert.Equal("第1工区", form.TextBox201.Text)
         form.Close()
