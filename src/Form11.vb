@@ -26,6 +26,8 @@ Partial Public Class Form11
 
     ' Variables
     Private intHookProcHandle As Integer
+    ' Kept in a field so that the delegate lives as long as the native hook that calls it.
+    Private HookProc As tagCBTProc = AddressOf CBTProc
     ''' <summary>
     ''' This must match the CBT hook procedure signature that SetWindowsHookEx calls.
     ''' </summary>
@@ -216,10 +218,11 @@ Partial Public Class Form11
         dwThisId = GetCurrentThreadId()
         ' A thread-local CBT hook catches the next window this thread activates, which is the
         ' message box below, so CBTProc can move it. If the hook cannot be set (handle 0), no
-        ' confirmation is shown and the data is still saved.
-        intHookProcHandle = SetWindowsHookEx(WH_CBT, AddressOf CBTProc, lpPrevWndFunc, dwThisId)
+        ' confirmation is shown and the data is still saved. No leaves the form open, unsaved.
+        intHookProcHandle = SetWindowsHookEx(WH_CBT, HookProc, lpPrevWndFunc, dwThisId)
         If intHookProcHandle <> 0 Then
             Msg = MsgBox("入力終了ＯＫ", MsgBoxStyle.YesNo)
+            If Msg = MsgBoxResult.No Then Exit Sub
         End If
 
         TITLE = TextBox201.Text

@@ -6,6 +6,8 @@ Public Class Form13
     Private Const swp_NoZOrder = 4
     Private Const swp_NoActivate = 16
     Private intHookProcHandle As Integer
+    ' Kept in a field so that the delegate lives as long as the native hook that calls it.
+    Private HookProc As tagCBTProc = AddressOf CBTProc
 
     Public Declare Function GetWindowLong Lib "user32" Alias "GetWindowLongA" (ByVal hWnd As IntPtr, ByVal nIndex As Integer) As IntPtr
     Public Declare Function GetCurrentThreadId Lib "kernel32" () As Integer
@@ -214,7 +216,7 @@ Public Class Form13
 
             threadID = GetCurrentThreadId()
 
-            intHookProcHandle = SetWindowsHookEx(WH_CBT, AddressOf CBTProc, hInst, threadID)
+            intHookProcHandle = SetWindowsHookEx(WH_CBT, HookProc, hInst, threadID)
             If Not intHookProcHandle = 0 Then
                 Msg = MsgBox("ポンプの選定ＯＫ", MsgBoxStyle.YesNo)
             End If

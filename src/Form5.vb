@@ -34,6 +34,8 @@ Public Class Form5
     ''' is activated.
     ''' </summary>
     Private intHookProcHandle As Integer
+    ' Kept in a field so that the delegate lives as long as the native hook that calls it.
+    Private HookProc As tagCBTProc = AddressOf CBTProc
 
 #End Region
 
@@ -395,10 +397,12 @@ Public Class Form5
         Dim dwThreadId As Integer = GetCurrentThreadId()
 
         ' The hook is installed just before MsgBox so that CBTProc sees the message box's
-        ' activation. The box is shown only when the hook was installed.
-        intHookProcHandle = SetWindowsHookEx(WH_CBT, AddressOf CBTProc, lpfn, dwThreadId)
+        ' activation. The box is shown only when the hook was installed; No leaves the form open,
+        ' unsaved.
+        intHookProcHandle = SetWindowsHookEx(WH_CBT, HookProc, lpfn, dwThreadId)
         If intHookProcHandle Then
             Msg = MsgBox("入力終了ＯＫ", MsgBoxStyle.YesNo, Nothing)
+            If Msg = vbNo Then GoTo 145
         End If
 
         filenum = FreeFile()
@@ -449,10 +453,10 @@ Public Class Form5
 
 
     Private Sub TextBox401_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox401.KeyPress
-        ' Only digits and "." get through, so Enter is swallowed here as well and only moves the
-        ' focus. A minus sign cannot be typed, so the negative checks on OK catch pasted text
-        ' only.
-        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." Then
+        ' Only digits, "." and Backspace get through, so Enter is swallowed here as well and only
+        ' moves the focus. A minus sign cannot be typed, so the negative checks on OK catch pasted
+        ' text only.
+        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = ControlChars.Cr Then
@@ -461,7 +465,7 @@ Public Class Form5
         End If
     End Sub
     Private Sub TextBox402_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox402.KeyPress
-        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." Then
+        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = ControlChars.Cr Then
@@ -469,7 +473,7 @@ Public Class Form5
         End If
     End Sub
     Private Sub TextBox403_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox403.KeyPress
-        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." Then
+        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = ControlChars.Cr Then
@@ -477,7 +481,7 @@ Public Class Form5
         End If
     End Sub
     Private Sub TextBox404_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox404.KeyPress
-        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." Then
+        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = ControlChars.Cr Then
@@ -485,7 +489,7 @@ Public Class Form5
         End If
     End Sub
     Private Sub TextBox405_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox405.KeyPress
-        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." Then
+        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = ControlChars.Cr Then
@@ -493,7 +497,7 @@ Public Class Form5
         End If
     End Sub
     Private Sub TextBox21_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox21.KeyPress
-        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." Then
+        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = ControlChars.Cr Then
@@ -501,7 +505,7 @@ Public Class Form5
         End If
     End Sub
     Private Sub TextBox406_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox406.KeyPress
-        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." Then
+        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         ' In case 2 the permeability box TextBox407 is locked, so Enter skips to TextBox408.
@@ -517,7 +521,7 @@ Public Class Form5
 
     End Sub
     Private Sub TextBox407_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox407.KeyPress
-        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." Then
+        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         ' In case 1 TextBox408 and TextBox409 are locked, so Enter goes straight to the safety
@@ -533,7 +537,7 @@ Public Class Form5
         End If
     End Sub
     Private Sub TextBox408_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox408.KeyPress
-        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." Then
+        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = ControlChars.Cr Then
@@ -541,7 +545,7 @@ Public Class Form5
         End If
     End Sub
     Private Sub TextBox409_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox409.KeyPress
-        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." Then
+        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = ControlChars.Cr Then
@@ -549,7 +553,7 @@ Public Class Form5
         End If
     End Sub
     Private Sub TextBox410_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox410.KeyPress
-        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." Then
+        If ((e.KeyChar < "0"c) Or (e.KeyChar > "9"c)) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = ControlChars.Cr Then

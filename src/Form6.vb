@@ -16,6 +16,8 @@ Public Class Form6
     Private Const SWP_NOZORDER = &H4
     Private Const SWP_NOACTIVATE = &H10
     Private intHookProcHandle As Int32
+    ' Kept in a field so that the delegate lives as long as the native hook that calls it.
+    Private HookProc As tagCBTProc = AddressOf CBTProc
     Public Declare Function GetCurrentThreadId Lib "kernel32" () As Integer
     Public Declare Function SetWindowsHookEx Lib "user32" Alias "SetWindowsHookExA" (ByVal idHook As Integer, ByVal lpfn As tagCBTProc, ByVal hMod As IntPtr, ByVal dwThreadId As Integer) As Integer
     Delegate Function tagCBTProc(ByVal nCode As Integer, ByVal wParam As IntPtr, ByVal lParam As Integer) As Integer
@@ -291,10 +293,12 @@ Public Class Form6
         Dim hwnd = GetWindowLong(Me.Handle, GWL_HINSTANCE)
         Dim dwThreadID = GetCurrentThreadId()
         ' The hook is installed for this thread only and must be in place before MsgBox runs. If
-        ' it fails (0), no confirmation box is shown and Msg keeps its previous value.
-        intHookProcHandle = SetWindowsHookEx(WH_CBT, AddressOf CBTProc, hwnd, dwThreadID)
+        ' it fails (0), no confirmation box is shown and Msg keeps its previous value. No (7)
+        ' leaves the form open, unsaved.
+        intHookProcHandle = SetWindowsHookEx(WH_CBT, HookProc, hwnd, dwThreadID)
         If intHookProcHandle <> 0 Then
             Msg = MsgBox("入力終了ＯＫ", MsgBoxStyle.YesNo)
+            If Msg = 7 Then Exit Sub
         End If
 
         filenum = FreeFile()                                  'データ保存
@@ -344,51 +348,51 @@ Public Class Form6
         NEW4 = 999
     End Sub
     Private Sub TextBox401_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox401.KeyPress
-        ' Only digits and "." get through. Enter is also marked handled, so the multiline box gets
-        ' no line break, and focus moves on to the next field in screen order.
-        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." Then
+        ' Only digits, "." and Backspace get through. Enter is also marked handled, so the
+        ' multiline box gets no line break, and focus moves on to the next field in screen order.
+        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = Chr(13) Then TextBox402.Focus()
     End Sub
     Private Sub TextBox402_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox402.KeyPress
-        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." Then
+        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = Chr(13) Then TextBox403.Focus()
     End Sub
     Private Sub TextBox403_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox403.KeyPress
-        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." Then
+        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = Chr(13) Then TextBox404.Focus()
     End Sub
     Private Sub TextBox404_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox404.KeyPress
-        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." Then
+        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = Chr(13) Then TextBox405.Focus()
     End Sub
     Private Sub TextBox405_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox405.KeyPress
-        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." Then
+        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = Chr(13) Then TextBox21.Focus()
     End Sub
     Private Sub TextBox21_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox21.KeyPress
-        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." Then
+        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = Chr(13) Then TextBox408.Focus()
     End Sub
     Private Sub TextBox408_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox408.KeyPress
-        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." Then
+        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = Chr(13) Then TextBox410.Focus()
     End Sub
     Private Sub TextBox410_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox410.KeyPress
-        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." Then
+        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
         If e.KeyChar = Chr(13) Then Button401.Focus()

@@ -29,6 +29,8 @@ Public Class Form7
     Private Const SWP_NOZORDER As Integer = &H4
     Private Const SWP_NOACTIVATE As Integer = &H10
     Private intHookProcHandle As Integer
+    ' Kept in a field so that the delegate lives as long as the native hook that calls it.
+    Private HookProc As tagCBTProc = AddressOf CBTProc
     Private Sub Form7_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'フォーム表示時にスクリーンの幅を取得
         DISPH = Screen.PrimaryScreen.Bounds.Height
@@ -206,13 +208,15 @@ Public Class Form7
         lngThreadId = GetCurrentThreadId()
         intHookProcHandle = SetWindowsHookEx( _
          WH_CBT, _
-         AddressOf CBTProc, _
+         HookProc, _
          lngHwnd, _
          lngThreadId)
 
-        ' The confirmation box is shown only if the hook was installed.
+        ' The confirmation box is shown only if the hook was installed. No leaves the form open,
+        ' unsaved.
         If intHookProcHandle Then
             Msg = MsgBox("入力終了ＯＫ", vbYesNo)
+            If Msg = vbNo Then Exit Sub
         End If
         '保存ファイル書き込み
         '保存ファイルオープン

@@ -141,8 +141,8 @@ Partial Public Class GOPRI
                 DAT1 = Format(DEG, "##0.000000")
                 PTEXT(4) = "α ＝ " & DAT1 & " 度 "
                 PTEXT(1) = "L3 ＝ Ｈ × n2 ＝ " & PR(44) & " × " & PR(43) & " ＝ " & PR(131) & " ｍ "
-                PTEXT(2) = "L4 ＝ L2 - L3 ＝ " & PR(44) & " - " & PR(131) & " ＝ " & PR(147) & " ｍ "
-                PTEXT(3) = "L5 ＝ L4 + 0.3×L3 ＝ " & PR(147) & " - 0.3 × " & PR(131) & " ＝ " & PR(148) & " ｍ "
+                PTEXT(2) = "L4 ＝ L2 - L3 ＝ " & PR(40) & " - " & PR(131) & " ＝ " & PR(147) & " ｍ "
+                PTEXT(3) = "L5 ＝ L4 + 0.3×L3 ＝ " & PR(147) & " + 0.3 × " & PR(131) & " ＝ " & PR(148) & " ｍ "
                 PTEXT(5) = "L1 ＝ L5 - ａ×cosα ＝ " & PR(148) & " - " & PR(135) & " × cos" & DAT1 & "° ＝ " & PR(136) & " ｍ "
                 .DrawString(PTEXT(5), FONTAP, Brushes.Black, X:=X5, Y:=Y5 + 0)
                 .DrawString(PTEXT(1), FONTAP, Brushes.Black, X:=X5, Y:=Y5 + 20)

@@ -199,7 +199,7 @@ Partial Public Class GOPRI
                                 .DrawString("：堤体延長（ｍ）", FONTAP, Brushes.Black, 258, Y5 + 80)
                                 Y5 = Y5 + 112
                             Else
-                                .DrawString("Ｑo ＝ k × sinα × sinα × ａ × BL ", FONTAP, Brushes.Black, X5, Y5)
+                                .DrawString("Ｑo ＝ k × sinα × tanα × ａ × BL ", FONTAP, Brushes.Black, X5, Y5)
                                 .DrawString("＝ " & DAT101 & " × " & DATSIN & " × " & DATTAN & " × " & PR(135) & " × " & PR(119), FONTAP, Brushes.Black, X5 + LINE1, Y5 + 32)
                                 .DrawString("＝ " & DAT105 & " × " & PR(119), FONTAP, Brushes.Black, X5 + LINE1, Y5 + 64)
                                 .DrawString(DAT103, FONTAP, Brushes.Black, X5 + LINE102, Y5 + 96)
@@ -305,7 +305,7 @@ Partial Public Class GOPRI
                             DAT5 = "4 × " & DAT101 & " × " & PR(44)
                             DAT6 = "9 × " & PR(136)
                             DAT7 = DAT102 & " × " & PR(44) & " × " & PR(47)
-                            DAT8 = "{ 4 × " & DAT101 & " × " & PR(40) & "2 "
+                            DAT8 = "{ 4 × " & DAT101 & " × " & PR(44) & "2 "
                             DAT9 = " + " & DAT102 & " × " & PR(44) & " × " & PR(47) & " }"
                             DAT12 = "Ｑo ＝ 4ｋ・Ｈ2"
                             DAT13 = "Ｑo ＝ { 4 × " & DAT101 & " × " & PR(44)
@@ -375,7 +375,7 @@ Partial Public Class GOPRI
                             .DrawString("：堤体前面傾斜角（度）", FONTAP, Brushes.Black, 258, Y5 + 120)
                             .DrawString("BL", FONTAP, Brushes.Black, 255, Y5 + 140, stringFormat02)
                             .DrawString("：堤体延長（ｍ）", FONTAP, Brushes.Black, 258, Y5 + 140)
-                            Y5 = Y5 + 152
+                            Y5 = Y5 + 172
                         Else
                             If (C(24) > (30 * Math.PI / 180)) Then
                                 DAT1 = "Ｑo＝ "

@@ -121,7 +121,7 @@ Partial Public Class GOPRI
                     X5 = 188
                     Y5 = 164
                     X6 = 308
-                    PTEXT(4) = "Ｒ＝   575×Ｓ×　　Ｂ・ｋ ＝   3000 ×" + PR(42) + "×　  " + PR(41) + "×" + DAT1
+                    PTEXT(4) = "Ｒ＝   575×Ｓ×　　Ｂ・ｋ ＝   575 ×" + PR(42) + "×　  " + PR(41) + "×" + DAT1
                     PTEXT(5) = Format(C(13), "＝  ###,###,##0.000 m")
 
                     SingleSize = .MeasureString(PTEXT(4), FONTAP)
@@ -532,7 +532,7 @@ Partial Public Class GOPRI
                         SingleSize = .MeasureString("π・ｋ（Ｈ －ｈ ", FONTAP)
                         LINE7 = SingleSize.Width
 
-                        .DrawString("π・ｋ・（Ｈ －ｈ ）", FONTAP, Brushes.Black, TABSET(5) + LINE3 + LINE4 / 2, Y5, stringFormat01)
+                        .DrawString("π・ｋ（Ｈ －ｈ ）", FONTAP, Brushes.Black, TABSET(5) + LINE3 + LINE4 / 2, Y5, stringFormat01)
 
                         ' The drawn formula leaves blanks after Ｈ and ｈ. LINE6 and LINE7 are the
                         ' widths of the text up to those blanks. The FONTMP "2" is drawn there, 2
@@ -862,8 +862,8 @@ Partial Public Class GOPRI
 
                 X5 = 188
                 Y5 = 164
-                X6 = 312
-                PTEXT(4) = "Ｒ＝   575×Ｓ×　　Ｂ・ｋ ＝   3000 ×" + PR(53) + "×　  " + PR(52) + "×" + DAT1
+                X6 = 308
+                PTEXT(4) = "Ｒ＝   575×Ｓ×　　Ｂ・ｋ ＝   575 ×" + PR(53) + "×　  " + PR(52) + "×" + DAT1
                 PTEXT(5) = Format(U(15), "＝  ###,###,##0.000 m")
                 SingleSize = .MeasureString(PTEXT(4), FONTAP)
                 LINE1 = SingleSize.Width
@@ -871,15 +871,15 @@ Partial Public Class GOPRI
 
                 .DrawLine(Pens.Black, X6, Y5 + 11, X6 + 4, Y5 + 14)
                 .DrawLine(Pens.Black, X6 + 4, Y5 + 14, X6 + 8, Y5)
-                .DrawLine(Pens.Black, X6 + 8, Y5, X6 + 28, Y5)
+                .DrawLine(Pens.Black, X6 + 8, Y5, X6 + 48, Y5)
 
                 X5 = 272
                 Y5 = 164
-                X6 = 82 + LINE1
+                X6 = 22 + LINE1
 
                 .DrawLine(Pens.Black, X6, Y5 + 11, X6 + 4, Y5 + 14)
                 .DrawLine(Pens.Black, X6 + 4, Y5 + 14, X6 + 8, Y5)
-                .DrawLine(Pens.Black, X6 + 8, Y5, X6 + 104, Y5)
+                .DrawLine(Pens.Black, X6 + 8, Y5, X6 + 168, Y5)
 
                 .DrawString(PTEXT(5), FONTAP, Brushes.Black, 203, Y5 + 32)
 
@@ -901,7 +901,7 @@ Partial Public Class GOPRI
             Else                          '入力値
                 .DrawString("       影響半径は、入力値を用いる。", FONTAP, Brushes.Black, 116, 132)
 
-                PTEXT(5) = Format(C(13), "Ｒ＝  ###,###,##0.000 m")
+                PTEXT(5) = Format(U(15), "Ｒ＝  ###,###,##0.000 m")
 
                 .DrawString(PTEXT(5), FONTAP, Brushes.Black, 188, 164)
 
@@ -943,7 +943,7 @@ Partial Public Class GOPRI
             '↓↓↓↓   Q0のロッキング↓↓↓↓
             PTEXT(8) = Format(U(17), "＝  ###,###,##0.000 m  /min")
 
-            DAT1 = Format(C(14), "Ｑo ＝  ###,###,##0.000 m ")
+            DAT1 = Format(U(17), "Ｑo ＝  ###,###,##0.000 m ")
 
             SingleSize = .MeasureString(DAT1, FONTAP)
             LINE1 = SingleSize.Width

@@ -29,8 +29,8 @@ Partial Public Class GOPRI
                 ' its own X/Y pair in APPN, and only one pair is used per call.
                 Select Case ComboBoxB2.Text
                     Case ""
-                        ' Empty ComboBoxB2 text draws at the same place as "右上". Here "XX/TT"
-                        ' gives "n / total" with spaces, while the named positions give "n/total".
+                        ' Empty ComboBoxB2 text draws at the same place as "右上", in the same
+                        ' "n/total" form for "XX/TT".
                         APPN(0) = PAPERSIZEWIDTH - XXBOTTOM + BXXX
                         ' The top page number starts two text heights above YYTOP, moved down by
                         ' 10 and then by the Y offset. With YYTOP 100 and a text height of 20 it
@@ -45,7 +45,7 @@ Partial Public Class GOPRI
                             Case "No.  XX"
                                 PNO = "No. " & BPNON
                             Case "XX/TT"
-                                PNO = BPNON & " / " & BPNOM
+                                PNO = BPNON & "/" & BPNOM
                         End Select
                         .DrawString(PNO, FONTB, Brushes.Black, APPN(0), APPN(1), stringFormat02)
                         If CheckBoxBU.Checked = True Then

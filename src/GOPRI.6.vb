@@ -95,7 +95,7 @@ Partial Public Class GOPRI
             .DrawString(PTEXT(20), FONTAP, Brushes.Black, 0, 0)
             .ResetTransform()
             LINE1 = Len(PTEXT(19)) * 4
-            .TranslateTransform(VIEWX(9) - 16, (VIEWY(5) + VIEWY(1)) / 2 + LINE1)
+            .TranslateTransform(VIEWX(9) - 16, (VIEWY(5) + VIEWY(2)) / 2 + LINE1)
             .RotateTransform(-90)
             .DrawString(PTEXT(19), FONTAP, Brushes.Black, 0, 0)
             ' Leaves the Graphics untransformed, so later drawing on it uses plain pixel

@@ -163,7 +163,7 @@ Partial Public Class GOPRI
                 G3.DrawString("Δa", fontHP1, hatubr, XP + 194, YP + 64)
                 G3.DrawString("a", fontHP1, hatubr, XP + 206, YP + 74)
 
-                G3.DrawString("図－3　模　式　図", fontHP1, System.Drawing.Brushes.Black, XP + 119, YP + 128, stringFormat01)
+                G3.DrawString("図－1　模　式　図", fontHP1, System.Drawing.Brushes.Black, XP + 119, YP + 128, stringFormat01)
 
 
             ' Impervious body on a pervious layer. No seepage line is drawn through the body.

@@ -30,6 +30,28 @@ Public Class EmbankmentTests
     End Sub
 
     <Fact>
+    Public Sub NoToTheConfirmationKeepsForm7AndForm5OpenUnsaved()
+        Start().Close()
+        Dim basic = Opened(Of CYBEVO.Form7)()
+        basic.Radio402.Checked = True
+        Using box As New Dialogs(DialogResult.No)
+            basic.Button401.PerformClick()
+            Assert.Equal({"入力終了ＯＫ"}, box.Messages)
+        End Using
+        Assert.False(basic.IsDisposed)
+        Assert.Equal(0, Record(38))
+        basic.Close()
+
+        Dim sizes = DimensionsForm()
+        Using New Dialogs(DialogResult.No)
+            sizes.Button401.PerformClick()
+        End Using
+        Assert.False(sizes.IsDisposed)
+        Assert.Equal(0, Record(40))
+        sizes.Close()
+    End Sub
+
+    <Fact>
     Public Sub Form7ShowsTheSavedConditionWithItsFigure()
         Start().Close()
         SaveBasicData(2)
@@ -69,6 +91,14 @@ Public Class EmbankmentTests
         ' C(0) to C(11) in records 38 to 49; L2 = L0 + h(n1 + n2) = 3 + 2 × 3.5.
         Assert.Equal({3.0, 3, 10, 2, 1.5, 2, 1.5, 0.001, 0.002, 5, 1.2, 100}, Enumerable.Range(38, 12).Select(AddressOf Record).ToArray())
         Assert.Equal(14, Record(77))
+    End Sub
+
+    <Fact>
+    Public Sub Form5NumberBoxTakesBackspace()
+        Dim form = DimensionsForm()
+        Assert.False(Pressed(form.TextBox401, ControlChars.Back))
+        Assert.True(Pressed(form.TextBox401, "a"c))
+        form.Close()
     End Sub
 
     <Fact>

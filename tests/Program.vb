@@ -81,6 +81,13 @@ Friend Module Program
         Return value
     End Function
 
+    ''' <summary>A key typed into a box, as the box raises it to the form; True when the form swallows it.</summary>
+    Function Pressed(ByVal box As TextBox, ByVal key As Char) As Boolean
+        Dim typed As New KeyPressEventArgs(key)
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {typed})
+        Return typed.Handled
+    End Function
+
     ''' <summary>Shows a form as Form4 does, so that its Load runs.</summary>
     Function Opened(Of T As {Form, New})() As T
         Dim f As New T

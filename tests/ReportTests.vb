@@ -124,6 +124,54 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub SteepFrontSlopeLengthsAreWorkedWithTheirOwnValues()
+        EmbankmentCase(1)
+        ' α (C(24), record 130) above 30°, as the calculation leaves it.
+        Store(130, 0.7)
+        Using report As New CYBEVO.GOPRI
+            Render(report.PrintDocument1)
+            report.NumericUpDown1.Value = 2
+            Render(report.PrintDocument3)
+        End Using
+        ' L2 = 10 from Form5.
+        Assert.StartsWith("L4 ＝ L2 - L3 ＝ 10.000 - ", CYBEVO.PTEXT(2))
+        Assert.Contains("＝ 0.000 + 0.3 × 0.000 ＝", CYBEVO.PTEXT(3))
+    End Sub
+
+    <Fact>
+    Public Sub GentleFrontSlopeDischargeIsPrintedWithSinAndTan()
+        EmbankmentCase(1)
+        Dim before = PrintedFiles()
+        Using report As New CYBEVO.GOPRI
+            Render(report.PrintDocument1)
+            report.NumericUpDown1.Value = 3
+            report.Button4.PerformClick()
+        End Using
+        Assert.Equal(before + 1, PrintedFiles(before + 1))
+        Assert.Contains("Ｑo ＝ k × sinα × tanα × ａ × BL", PrintedText())
+    End Sub
+
+    <Fact>
+    Public Sub WellReportReadsTheStoredRecords()
+        WellCase(1)
+        ' Layers 1 and 3 are aquifers (T, records 380 to 389); the radii of influence as the
+        ' calculation leaves them: confined C(13) (record 119), unconfined U(15) (record 249).
+        Store(380, 1)
+        Store(382, 1)
+        Store(119, 80)
+        Store(249, 150)
+        ' 影響範囲の決定方法: 入力値 (Form2's Radio209, D(2) in record 5).
+        Store(5, 2)
+        Using report As New CYBEVO.GOPRI
+            Assert.Equal({"1.00000000e+00", "1.00000000e+00"}, {CYBEVO.PR(380), CYBEVO.PR(382)})
+            Render(report.PrintDocument1)
+            report.NumericUpDown1.Value = 5
+            Render(report.PrintDocument7)
+        End Using
+        Assert.Equal("Ｒ＝  150.000 m", CYBEVO.PTEXT(5))
+    End Sub
+
+    <Fact>
     Public Sub ContentsLineAndZoomChooseWhatThePreviewShows()
         EmbankmentCase(1)
         Using report As New CYBEVO.GOPRI
@@ -227,6 +275,19 @@ Public Class ReportTests
             Threading.Thread.Sleep(200)
         End While
         Return PrintedFiles()
+    End Function
+
+    ''' <summary>The text of the newest PDF in the printer stand-in's folder, in the order it was drawn.</summary>
+    Private Shared Function PrintedText() As String
+        Dim newest = New DirectoryInfo(Printed).GetFiles().OrderBy(Function(f) f.LastWriteTime).Last()
+        Dim until = Now.AddSeconds(10)
+        Do
+            Using pdftotext = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("pdftotext", "-raw """ & newest.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                Dim text = pdftotext.StandardOutput.ReadToEnd()
+                If text <> "" OrElse Now > until Then Return text
+            End Using
+            Threading.Thread.Sleep(200)
+        Loop
     End Function
 
     Private Shared Function PrintedFiles() As Integer

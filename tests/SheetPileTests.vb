@@ -26,6 +26,28 @@ Public Class SheetPileTests
     End Sub
 
     <Fact>
+    Public Sub NoToTheConfirmationKeepsForm11AndForm6OpenUnsaved()
+        Start().Close()
+        Dim basic = Opened(Of CYBEVO.Form11)()
+        basic.Radio402.Checked = True
+        Using box As New Dialogs(DialogResult.No)
+            basic.Button401.PerformClick()
+            Assert.Equal({"入力終了ＯＫ"}, box.Messages)
+        End Using
+        Assert.False(basic.IsDisposed)
+        Assert.Equal(0, Record(38))
+        basic.Close()
+
+        Dim sizes = DimensionsForm()
+        Using New Dialogs(DialogResult.No)
+            sizes.Button401.PerformClick()
+        End Using
+        Assert.False(sizes.IsDisposed)
+        Assert.Equal(0, Record(39))
+        sizes.Close()
+    End Sub
+
+    <Fact>
     Public Sub Form11ShowsTheSavedChoiceWithItsFigure()
         Start().Close()
         SaveBasicData(True)
@@ -63,6 +85,14 @@ Public Class SheetPileTests
         Assert.Equal({2.0, 4, 3, 6, 2.5, 5, 3, 0.0001, 0.0001, 6, 1.5, 80}, Enumerable.Range(38, 12).Select(AddressOf Record).ToArray())
         Assert.Equal(3, Record(3))
         Assert.Equal(16, Record(77))
+    End Sub
+
+    <Fact>
+    Public Sub Form6NumberBoxTakesBackspace()
+        Dim form = DimensionsForm()
+        Assert.False(Pressed(form.TextBox401, ControlChars.Back))
+        Assert.True(Pressed(form.TextBox401, "a"c))
+        form.Close()
     End Sub
 
     <Fact>
