@@ -4,14 +4,19 @@
 Friend Module Program
 
     ''' <summary>
+    ''' The test data files' folder. The file dialogs open here: in a folder of pictures, such as the
+    ''' program's with its figures, Mono's dialog makes thumbnails on a thread that can deadlock
+    ''' with a dialog closed at once.
+    ''' </summary>
+    Friend ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "cybevo-tests")).FullName
+
+    ''' <summary>
     ''' Starts the program anew (the shared globals as at program start) and returns Form4 with a
     ''' new data file chosen with 新規作成.
     ''' </summary>
     Function Start() As CYBEVO.Form4
         Dim menu = Launch()
-        Dim folder = Path.Combine(Path.GetTempPath(), "cybevo-tests")
-        Directory.CreateDirectory(folder)
-        NewFile(menu, Path.Combine(folder, Guid.NewGuid().ToString("N") & ".dat"))
+        NewFile(menu, Path.Combine(Folder, Guid.NewGuid().ToString("N") & ".dat"))
         Return menu
     End Function
 
@@ -25,6 +30,7 @@ Friend Module Program
 
     ''' <summary>新規作成 in Form4, the file name typed into its dialog.</summary>
     Sub NewFile(ByVal menu As CYBEVO.Form4, ByVal file As String)
+        menu.SaveFileDialog1.InitialDirectory = Folder
         menu.SaveFileDialog1.FileName = file
         Using New Dialogs("")
             menu.Button401.PerformClick()
@@ -33,6 +39,7 @@ Friend Module Program
 
     ''' <summary>開く in Form4, the file chosen in its dialog.</summary>
     Sub OpenFile(ByVal menu As CYBEVO.Form4, ByVal file As String)
+        menu.OpenFileDialog1.InitialDirectory = Folder
         menu.OpenFileDialog1.FileName = file
         Using New Dialogs("")
             menu.Button402.PerformClick()

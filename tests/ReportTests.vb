@@ -169,6 +169,15 @@ Public Class ReportTests
             Render(report.PrintDocument7)
         End Using
         Assert.Equal("Ｒ＝  150.000 m", CYBEVO.PTEXT(5))
+
+        ' クサキンの式 (Form2's RadioButton11): its own coefficient in the substituted row.
+        Store(5, 3)
+        Using report As New CYBEVO.GOPRI
+            Render(report.PrintDocument1)
+            report.NumericUpDown1.Value = 5
+            Render(report.PrintDocument7)
+        End Using
+        Assert.StartsWith("Ｒ＝   575×Ｓ×　　Ｂ・ｋ ＝   575 ×", CYBEVO.PTEXT(4))
     End Sub
 
     <Fact>

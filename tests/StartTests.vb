@@ -18,6 +18,7 @@ Public Class StartTests
     Public Sub CancelledDialogLeavesTheFormsDisabled()
         Dim menu As New CYBEVO.Form4
         menu.Show()
+        menu.OpenFileDialog1.InitialDirectory = Folder
         Using New Dialogs(DialogResult.Cancel)
             menu.Button402.PerformClick()
         End Using
