@@ -70,6 +70,18 @@ Public Class ReportTests
         Return pages
     End Function
 
+    ''' <summary>
+    ''' Opens the report, which shows page 1 first, and renders the page with the given number as
+    ''' the preview then shows it.
+    ''' </summary>
+    Private Shared Sub ShowPage(ByVal number As Integer)
+        Using report As New CYBEVO.GOPRI
+            Render(report.PrintDocument1)
+            report.NumericUpDown1.Value = number
+            Render(report.PrintPreviewControl1.Document)
+        End Using
+    End Sub
+
     ''' <summary>Renders a document as the preview does; returns its page image.</summary>
     Private Shared Function Render(ByVal document As PrintDocument) As Bitmap
         Dim preview As New PreviewPrintController
@@ -128,11 +140,7 @@ Public Class ReportTests
         EmbankmentCase(1)
         ' α (C(24), record 130) above 30°, as the calculation leaves it.
         Store(130, 0.7)
-        Using report As New CYBEVO.GOPRI
-            Render(report.PrintDocument1)
-            report.NumericUpDown1.Value = 2
-            Render(report.PrintDocument3)
-        End Using
+        ShowPage(2)
         ' L2 = 10 from Form5.
         Assert.StartsWith("L4 ＝ L2 - L3 ＝ 10.000 - ", CYBEVO.PTEXT(2))
         Assert.Contains("＝ 0.000 + 0.3 × 0.000 ＝", CYBEVO.PTEXT(3))
@@ -162,21 +170,13 @@ Public Class ReportTests
         Store(249, 150)
         ' 影響範囲の決定方法: 入力値 (Form2's Radio209, D(2) in record 5).
         Store(5, 2)
-        Using report As New CYBEVO.GOPRI
-            Assert.Equal({"1.00000000e+00", "1.00000000e+00"}, {CYBEVO.PR(380), CYBEVO.PR(382)})
-            Render(report.PrintDocument1)
-            report.NumericUpDown1.Value = 5
-            Render(report.PrintDocument7)
-        End Using
+        ShowPage(5)
+        Assert.Equal({"1.00000000e+00", "1.00000000e+00"}, {CYBEVO.PR(380), CYBEVO.PR(382)})
         Assert.Equal("Ｒ＝  150.000 m", CYBEVO.PTEXT(5))
 
         ' クサキンの式 (Form2's RadioButton11): its own coefficient in the substituted row.
         Store(5, 3)
-        Using report As New CYBEVO.GOPRI
-            Render(report.PrintDocument1)
-            report.NumericUpDown1.Value = 5
-            Render(report.PrintDocument7)
-        End Using
+        ShowPage(5)
         Assert.StartsWith("Ｒ＝   575×Ｓ×　　Ｂ・ｋ ＝   575 ×", CYBEVO.PTEXT(4))
     End Sub
 
