@@ -70,7 +70,7 @@ Partial Public Class Form11
         FileOpen(filenum, savefile, OpenMode.Random)
 
         FileGet(filenum, TITLE, 1)
-        FileGet(filenum, PonP, 2)
+        FileGet(filenum, PONP, 2)
 
         '#####　定数　の入力　#################################################################
 
@@ -169,7 +169,7 @@ Partial Public Class Form11
 
 
     Private Sub Button401_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button401.Click
-        Dim lpPrevWndFunc As IntPtr
+        Dim hInst As IntPtr
         Dim dwThisId As Integer
 
         D(0) = 3
@@ -214,12 +214,12 @@ Partial Public Class Form11
             KEISUU = 36 / 60
         End If
 
-        lpPrevWndFunc = GetWindowLong(Me.Handle, GWL_HINSTANCE)
+        hInst = GetWindowLong(Me.Handle, GWL_HINSTANCE)
         dwThisId = GetCurrentThreadId()
         ' A thread-local CBT hook catches the next window this thread activates, which is the
         ' message box below, so CBTProc can move it. If the hook cannot be set (handle 0), no
         ' confirmation is shown and the data is still saved. No leaves the form open, unsaved.
-        intHookProcHandle = SetWindowsHookEx(WH_CBT, HookProc, lpPrevWndFunc, dwThisId)
+        intHookProcHandle = SetWindowsHookEx(WH_CBT, HookProc, hInst, dwThisId)
         If intHookProcHandle <> 0 Then
             Msg = MsgBox("入力終了ＯＫ", MsgBoxStyle.YesNo)
             If Msg = MsgBoxResult.No Then Exit Sub
@@ -230,10 +230,10 @@ Partial Public Class Form11
         filenum = FreeFile()
         FileOpen(filenum, savefile, OpenMode.Random)
 
-        ' These record numbers must match the ones Load reads: 1 title, 2 PonP, 3 D(0), 80 SANTEI,
+        ' These record numbers must match the ones Load reads: 1 title, 2 PONP, 3 D(0), 80 SANTEI,
         ' 86 OBI, 90 TOUSUI, 91 KEISUU.
         FilePut(filenum, TITLE, 1)
-        FilePut(filenum, PonP, 2)
+        FilePut(filenum, PONP, 2)
 
         FilePut(filenum, C(0), 38)
         FilePut(filenum, D(0), 3)

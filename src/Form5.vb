@@ -393,13 +393,13 @@ Public Class Form5
 
         ' GWL_HINSTANCE returns the module instance handle, which is passed as hMod for the
         ' thread-local CBT hook.
-        Dim lpfn As IntPtr = GetWindowLong(Me.Handle, GWL_HINSTANCE)
+        Dim hInst As IntPtr = GetWindowLong(Me.Handle, GWL_HINSTANCE)
         Dim dwThreadId As Integer = GetCurrentThreadId()
 
         ' The hook is installed just before MsgBox so that CBTProc sees the message box's
         ' activation. The box is shown only when the hook was installed; No leaves the form open,
         ' unsaved.
-        intHookProcHandle = SetWindowsHookEx(WH_CBT, HookProc, lpfn, dwThreadId)
+        intHookProcHandle = SetWindowsHookEx(WH_CBT, HookProc, hInst, dwThreadId)
         If intHookProcHandle Then
             Msg = MsgBox("入力終了ＯＫ", MsgBoxStyle.YesNo, Nothing)
             If Msg = vbNo Then GoTo 145

@@ -38,9 +38,9 @@ Public Class Form6
             Msg = MsgBox("基本データが未入力です", MsgBoxStyle.OkOnly, "データ入力不足")
             If Msg = 1 Then
                 Me.DialogResult = DialogResult.OK
-                Dim Page As New Form2()
-                Page.ShowDialog()
-                Page.Dispose()
+                Dim F2 As New Form2()
+                F2.ShowDialog()
+                F2.Dispose()
                 Exit Sub
             End If
         End If
@@ -288,14 +288,12 @@ Public Class Form6
         C(7) = C(8)                                           '計算透水係数をkfに代入
         C(9) = C(3)                                           '計算不透水層までの深さをｄに代入
 
-        ' The value passed as hMod is the instance handle read from this form's window, not a
-        ' window handle.
-        Dim hwnd = GetWindowLong(Me.Handle, GWL_HINSTANCE)
+        Dim hInst = GetWindowLong(Me.Handle, GWL_HINSTANCE)
         Dim dwThreadID = GetCurrentThreadId()
         ' The hook is installed for this thread only and must be in place before MsgBox runs. If
         ' it fails (0), no confirmation box is shown and Msg keeps its previous value. No (7)
         ' leaves the form open, unsaved.
-        intHookProcHandle = SetWindowsHookEx(WH_CBT, HookProc, hwnd, dwThreadID)
+        intHookProcHandle = SetWindowsHookEx(WH_CBT, HookProc, hInst, dwThreadID)
         If intHookProcHandle <> 0 Then
             Msg = MsgBox("入力終了ＯＫ", MsgBoxStyle.YesNo)
             If Msg = 7 Then Exit Sub

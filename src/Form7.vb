@@ -199,17 +199,17 @@ Public Class Form7
             KEISUU = 0.6
         End If
 
-        Dim lngHwnd As IntPtr
+        Dim hInst As IntPtr
         Dim lngThreadId As Integer
 
         ' The module instance handle goes in as hMod. The hook is limited to this thread, so it
         ' only sees windows this form's thread creates, such as the message box below.
-        lngHwnd = GetWindowLong(Me.Handle, GWL_HINSTANCE)
+        hInst = GetWindowLong(Me.Handle, GWL_HINSTANCE)
         lngThreadId = GetCurrentThreadId()
         intHookProcHandle = SetWindowsHookEx( _
          WH_CBT, _
          HookProc, _
-         lngHwnd, _
+         hInst, _
          lngThreadId)
 
         ' The confirmation box is shown only if the hook was installed. No leaves the form open,

@@ -13,8 +13,8 @@ Partial Public Class GOPRI
         PNO = PNO + 1
         PrintArea(e.Graphics)
         DateTime(e.Graphics)
-        PageNomber(e.Graphics)
-        PageFootor(e.Graphics)
+        PageNumber(e.Graphics)
+        PageFooter(e.Graphics)
         ' Coordinates are in the Graphics' current page units. If PageUnit is left at the printing
         ' default of hundredths of an inch, y = 1100 is 11 inches down the page.
         With e.Graphics

@@ -48,8 +48,8 @@ Partial Public Class GOPRI
             ' painted over them.
             Call PrintArea(e.Graphics)
             Call DateTime(e.Graphics)
-            Call PageNomber(e.Graphics)
-            Call PageFootor(e.Graphics)
+            Call PageNumber(e.Graphics)
+            Call PageFooter(e.Graphics)
 
             ' Str gives a leading space for non-negative numbers. This is drawn at a fixed 20,
             ' 1100, not relative to the margins.

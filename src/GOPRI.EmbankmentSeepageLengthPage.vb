@@ -10,8 +10,8 @@ Partial Public Class GOPRI
 
         Call PrintArea(e.Graphics)
         Call DateTime(e.Graphics)
-        Call PageNomber(e.Graphics)
-        Call PageFootor(e.Graphics)
+        Call PageNumber(e.Graphics)
+        Call PageFooter(e.Graphics)
 
         With e.Graphics
             '************

@@ -6,7 +6,7 @@ Partial Public Class GOPRI
     ''' nothing when CheckBoxB is unchecked. FONTB must be set before the call because every
     ''' measurement uses it.
     ''' </summary>
-    Private Sub PageNomber(ByVal PN As Graphics)
+    Private Sub PageNumber(ByVal PN As Graphics)
         With PN
             ' Ten slots hold one X/Y pair per position. They are Integers, so the Single
             ' measurements are rounded when stored.
@@ -22,8 +22,8 @@ Partial Public Class GOPRI
                 BXXX = 0
                 BYYY = 0
             End If
-            Dim PNO As String
-            PNO = ""
+            Dim PNOTEXT As String
+            PNOTEXT = ""
             If CheckBoxB.Checked = True Then
                 ' Any ComboBoxB2 text not listed here draws no page number. Each position writes
                 ' its own X/Y pair in APPN, and only one pair is used per call.
@@ -37,62 +37,62 @@ Partial Public Class GOPRI
                         ' starts at 100 - 40 + 10 = 70. The height is measured on the bare number,
                         ' not on the full "No. n" text, and the result is rounded to an Integer.
                         APPN(1) = YYTOP - .MeasureString(BPNON, FONTB).Height * 2 + 10 + BYYY
-                        ' If ComboBoxB1 holds any other text, PNO stays empty, and the underline
+                        ' If ComboBoxB1 holds any other text, PNOTEXT stays empty, and the underline
                         ' and frame are measured on an empty string.
                         Select Case ComboBoxB1.Text
                             Case ""
-                                PNO = "No. " & BPNON
+                                PNOTEXT = "No. " & BPNON
                             Case "No.  XX"
-                                PNO = "No. " & BPNON
+                                PNOTEXT = "No. " & BPNON
                             Case "XX/TT"
-                                PNO = BPNON & "/" & BPNOM
+                                PNOTEXT = BPNON & "/" & BPNOM
                         End Select
-                        .DrawString(PNO, FONTB, Brushes.Black, APPN(0), APPN(1), stringFormat02)
+                        .DrawString(PNOTEXT, FONTB, Brushes.Black, APPN(0), APPN(1), stringFormat02)
                         If CheckBoxBU.Checked = True Then
                             ' The underline and frame run left from the anchor by the measured
                             ' width, to sit under text that stringFormat02 draws ending at the
                             ' anchor. If that format's alignment changes, these lines must change
                             ' with it.
-                            .DrawLine(Pens.Black, APPN(0) - .MeasureString(PNO, FONTB).Width, APPN(1) + .MeasureString(PNO, FONTB).Height, APPN(0), APPN(1) + .MeasureString(PNO, FONTB).Height)
+                            .DrawLine(Pens.Black, APPN(0) - .MeasureString(PNOTEXT, FONTB).Width, APPN(1) + .MeasureString(PNOTEXT, FONTB).Height, APPN(0), APPN(1) + .MeasureString(PNOTEXT, FONTB).Height)
                         End If
                         If CheckBoxBB.Checked = True Then
-                            .DrawRectangle(Pens.Black, APPN(0) - .MeasureString(PNO, FONTB).Width, APPN(1), .MeasureString(PNO, FONTB).Width, .MeasureString(PNO, FONTB).Height)
+                            .DrawRectangle(Pens.Black, APPN(0) - .MeasureString(PNOTEXT, FONTB).Width, APPN(1), .MeasureString(PNOTEXT, FONTB).Width, .MeasureString(PNOTEXT, FONTB).Height)
                         End If
                     Case "右上"
                         APPN(2) = PAPERSIZEWIDTH - XXBOTTOM + BXXX
                         APPN(3) = YYTOP - .MeasureString(BPNON, FONTB).Height * 2 + 10 + BYYY
                         Select Case ComboBoxB1.Text
                             Case ""
-                                PNO = "No. " & BPNON
+                                PNOTEXT = "No. " & BPNON
                             Case "No.  XX"
-                                PNO = "No. " & BPNON
+                                PNOTEXT = "No. " & BPNON
                             Case "XX/TT"
-                                PNO = BPNON & "/" & BPNOM
+                                PNOTEXT = BPNON & "/" & BPNOM
                         End Select
-                        .DrawString(PNO, FONTB, Brushes.Black, APPN(2), APPN(3), stringFormat02)
+                        .DrawString(PNOTEXT, FONTB, Brushes.Black, APPN(2), APPN(3), stringFormat02)
                         If CheckBoxBU.Checked = True Then
-                            .DrawLine(Pens.Black, APPN(2) - .MeasureString(PNO, FONTB).Width, APPN(3) + .MeasureString(PNO, FONTB).Height, APPN(2), APPN(3) + .MeasureString(PNO, FONTB).Height)
+                            .DrawLine(Pens.Black, APPN(2) - .MeasureString(PNOTEXT, FONTB).Width, APPN(3) + .MeasureString(PNOTEXT, FONTB).Height, APPN(2), APPN(3) + .MeasureString(PNOTEXT, FONTB).Height)
                         End If
                         If CheckBoxBB.Checked = True Then
-                            .DrawRectangle(Pens.Black, APPN(2) - .MeasureString(PNO, FONTB).Width, APPN(3), .MeasureString(PNO, FONTB).Width, .MeasureString(PNO, FONTB).Height)
+                            .DrawRectangle(Pens.Black, APPN(2) - .MeasureString(PNOTEXT, FONTB).Width, APPN(3), .MeasureString(PNOTEXT, FONTB).Width, .MeasureString(PNOTEXT, FONTB).Height)
                         End If
                     Case "左上"
                         APPN(4) = XXTOP + BXXX
                         APPN(5) = YYTOP - .MeasureString(BPNON, FONTB).Height * 2 + 10 + BYYY
                         Select Case ComboBoxB1.Text
                             Case ""
-                                PNO = "No. " & BPNON
+                                PNOTEXT = "No. " & BPNON
                             Case "No.  XX"
-                                PNO = "No. " & BPNON
+                                PNOTEXT = "No. " & BPNON
                             Case "XX/TT"
-                                PNO = BPNON & "/" & BPNOM
+                                PNOTEXT = BPNON & "/" & BPNOM
                         End Select
-                        .DrawString(PNO, FONTB, Brushes.Black, APPN(4), APPN(5), stringFormat03)
+                        .DrawString(PNOTEXT, FONTB, Brushes.Black, APPN(4), APPN(5), stringFormat03)
                         If CheckBoxBU.Checked = True Then
-                            .DrawLine(Pens.Black, APPN(4), APPN(5) + .MeasureString(PNO, FONTB).Height, APPN(4) + .MeasureString(PNO, FONTB).Width, APPN(5) + .MeasureString(PNO, FONTB).Height)
+                            .DrawLine(Pens.Black, APPN(4), APPN(5) + .MeasureString(PNOTEXT, FONTB).Height, APPN(4) + .MeasureString(PNOTEXT, FONTB).Width, APPN(5) + .MeasureString(PNOTEXT, FONTB).Height)
                         End If
                         If CheckBoxBB.Checked = True Then
-                            .DrawRectangle(Pens.Black, APPN(4), APPN(5), .MeasureString(PNO, FONTB).Width, .MeasureString(PNO, FONTB).Height)
+                            .DrawRectangle(Pens.Black, APPN(4), APPN(5), .MeasureString(PNOTEXT, FONTB).Width, .MeasureString(PNOTEXT, FONTB).Height)
                         End If
                     Case "右下"
                         APPN(6) = PAPERSIZEWIDTH - XXBOTTOM + BXXX
@@ -102,18 +102,18 @@ Partial Public Class GOPRI
                         APPN(7) = (YYTOP + YYHEIGHT) + .MeasureString(BPNON, FONTB).Height * 2 - 10 + BYYY
                         Select Case ComboBoxB1.Text
                             Case ""
-                                PNO = "No. " & BPNON
+                                PNOTEXT = "No. " & BPNON
                             Case "No.  XX"
-                                PNO = "No. " & BPNON
+                                PNOTEXT = "No. " & BPNON
                             Case "XX/TT"
-                                PNO = BPNON & "/" & BPNOM
+                                PNOTEXT = BPNON & "/" & BPNOM
                         End Select
-                        .DrawString(PNO, FONTB, Brushes.Black, APPN(6), APPN(7), stringFormat02)
+                        .DrawString(PNOTEXT, FONTB, Brushes.Black, APPN(6), APPN(7), stringFormat02)
                         If CheckBoxBU.Checked = True Then
-                            .DrawLine(Pens.Black, APPN(6) - .MeasureString(PNO, FONTB).Width, APPN(7) + .MeasureString(PNO, FONTB).Height, APPN(6), APPN(7) + .MeasureString(PNO, FONTB).Height)
+                            .DrawLine(Pens.Black, APPN(6) - .MeasureString(PNOTEXT, FONTB).Width, APPN(7) + .MeasureString(PNOTEXT, FONTB).Height, APPN(6), APPN(7) + .MeasureString(PNOTEXT, FONTB).Height)
                         End If
                         If CheckBoxBB.Checked = True Then
-                            .DrawRectangle(Pens.Black, APPN(6) - .MeasureString(PNO, FONTB).Width, APPN(7), .MeasureString(PNO, FONTB).Width, .MeasureString(PNO, FONTB).Height)
+                            .DrawRectangle(Pens.Black, APPN(6) - .MeasureString(PNOTEXT, FONTB).Width, APPN(7), .MeasureString(PNOTEXT, FONTB).Width, .MeasureString(PNOTEXT, FONTB).Height)
                         End If
 
                     Case "左下"
@@ -121,18 +121,18 @@ Partial Public Class GOPRI
                         APPN(9) = (YYTOP + YYHEIGHT) + .MeasureString(BPNON, FONTB).Height * 2 - 10 + BYYY
                         Select Case ComboBoxB1.Text
                             Case ""
-                                PNO = "No. " & BPNON
+                                PNOTEXT = "No. " & BPNON
                             Case "No.  XX"
-                                PNO = "No. " & BPNON
+                                PNOTEXT = "No. " & BPNON
                             Case "XX/TT"
-                                PNO = BPNON & "/" & BPNOM
+                                PNOTEXT = BPNON & "/" & BPNOM
                         End Select
-                        .DrawString(PNO, FONTB, Brushes.Black, APPN(8), APPN(9), stringFormat03)
+                        .DrawString(PNOTEXT, FONTB, Brushes.Black, APPN(8), APPN(9), stringFormat03)
                         If CheckBoxBU.Checked = True Then
-                            .DrawLine(Pens.Black, APPN(8), APPN(9) + .MeasureString(PNO, FONTB).Height, APPN(8) + .MeasureString(PNO, FONTB).Width, APPN(9) + .MeasureString(PNO, FONTB).Height)
+                            .DrawLine(Pens.Black, APPN(8), APPN(9) + .MeasureString(PNOTEXT, FONTB).Height, APPN(8) + .MeasureString(PNOTEXT, FONTB).Width, APPN(9) + .MeasureString(PNOTEXT, FONTB).Height)
                         End If
                         If CheckBoxBB.Checked = True Then
-                            .DrawRectangle(Pens.Black, APPN(8), APPN(9), .MeasureString(PNO, FONTB).Width, .MeasureString(PNO, FONTB).Height)
+                            .DrawRectangle(Pens.Black, APPN(8), APPN(9), .MeasureString(PNOTEXT, FONTB).Width, .MeasureString(PNOTEXT, FONTB).Height)
                         End If
                 End Select
             End If
@@ -144,7 +144,7 @@ Partial Public Class GOPRI
     ''' unchecked or ComboBoxC holds an unlisted text. An empty ComboBoxC behaves like "中央". FONTC
     ''' must be set before the call.
     ''' </summary>
-    Private Sub PageFootor(ByVal PF As Graphics)
+    Private Sub PageFooter(ByVal PF As Graphics)
         With PF
             Dim APPN(9) As Integer
             ' The offsets are recomputed on every call and are 0 unless CheckBoxCS is checked.
@@ -232,7 +232,7 @@ Partial Public Class GOPRI
             Select Case NumericUpDown1.Value - 1
                 Case 0
                     Try
-                        ' BPNON is the number PageNomber prints. It is set before the document is
+                        ' BPNON is the number PageNumber prints. It is set before the document is
                         ' attached and the preview is invalidated.
                         BPNON = 1
                         PrintPreviewControl1.Document = PrintDocument1

@@ -16,8 +16,8 @@ Partial Public Class GOPRI
         PNO = PNO + 1
         Call PrintArea(e.Graphics)
         Call DateTime(e.Graphics)
-        Call PageNomber(e.Graphics)
-        Call PageFootor(e.Graphics)      'フッタ印刷
+        Call PageNumber(e.Graphics)
+        Call PageFooter(e.Graphics)      'フッタ印刷
         With e.Graphics
             .DrawString(Str(BPNON), FONTAP, Brushes.Black, 20, 1100)
             .DrawString("§3.　排水ポンプ", FONTAP, Brushes.Black, 116, 100)
@@ -226,8 +226,8 @@ Partial Public Class GOPRI
         PNO = PNO + 1
         Call PrintArea(e.Graphics)
         Call DateTime(e.Graphics)
-        Call PageNomber(e.Graphics)
-        Call PageFootor(e.Graphics)      'フッタ印刷
+        Call PageNumber(e.Graphics)
+        Call PageFooter(e.Graphics)      'フッタ印刷
         With e.Graphics
             .DrawString(Str(BPNON), FONTAP, Brushes.Black, 20, 1100)
             .DrawString("    　各地層別地質データ", FONTAP, Brushes.Black, 116, 100)

@@ -16,9 +16,9 @@ Partial Public Class GOPRI
         '日付印字
         DateTime(e.Graphics)
         '頁数印字
-        PageNomber(e.Graphics)
+        PageNumber(e.Graphics)
         'ページフッダー
-        PageFootor(e.Graphics)
+        PageFooter(e.Graphics)
         With e.Graphics
             .DrawString(Str(BPNON), FONTAP, Brushes.Black, 20, 1100)
             If OBI = 1 Then

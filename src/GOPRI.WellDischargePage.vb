@@ -11,9 +11,9 @@ Partial Public Class GOPRI
         '　計算期日  -----------------------------
         DateTime(e.Graphics)
         '  ページ表示  --------------------------------
-        PageNomber(e.Graphics)
+        PageNumber(e.Graphics)
         '  フッター表示  --------------------------------
-        PageFootor(e.Graphics)
+        PageFooter(e.Graphics)
         '------------------------------------------------------------
         PTEXT(1) = Format(D(10), "       仮想井戸半径：ｒ＝###,###,##0.000 m")
         ' The divisors 3.142 and 2×3.142 are fixed text, not formatted from a value.

@@ -16,8 +16,8 @@ Partial Public Class GOPRI
 
         Call PrintArea(e.Graphics)
         Call DateTime(e.Graphics)
-        Call PageNomber(e.Graphics)
-        Call PageFootor(e.Graphics)
+        Call PageNumber(e.Graphics)
+        Call PageFooter(e.Graphics)
 
         With e.Graphics
             ' These are reset on every page. Only TABSET(5), the formula margin at 188, and
