@@ -76,8 +76,7 @@ Public Class Form13
 
     Private Sub Button1302_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1302.Click
         Msg = MsgBox("入出力選択画面に戻りますか", MsgBoxStyle.YesNo, "選択画面に戻る")
-        ' 6 is vbYes.
-        If Msg = 6 Then
+        If Msg = vbYes Then
             FileClose(filenum)
             Me.Close()
         Else
@@ -101,10 +100,10 @@ Public Class Form13
         FileOpen(filenum, savefile, OpenMode.Random)
         ComboBox1301.DroppedDown = True
         PONP = ComboBox1301.Text
-        Msg = 7
-        ' Msg starts at 7 (vbNo) so the body runs. Every path through the body either leaves Msg
-        ' other than 7 or exits the Sub, so it runs once.
-        Do While Msg = 7
+        Msg = vbNo
+        ' Msg starts at vbNo so the body runs. Every path through the body either leaves Msg
+        ' other than vbNo or exits the Sub, so it runs once.
+        Do While Msg = vbNo
             If PONP = "入力" Then
                 Do
                     PONP = InputBox("排水ポンプ名称を入力してください", "使用ポンプ名称の入力")

@@ -32,11 +32,11 @@ Public Class Form6
         DISPH = Screen.PrimaryScreen.Bounds.Height   '使用可能画面縦幅
         DISPW = Screen.PrimaryScreen.Bounds.Width    '使用可能画面横幅
 
-        ' Basic data has not been entered. OK (1) opens Form2 modally and skips loading, so the
+        ' Basic data has not been entered. OK opens Form2 modally and skips loading, so the
         ' boxes stay empty and no sketch is drawn.
         If NEW4 = 999 AndAlso NEW2 <> 9999 Then
             Msg = MsgBox("基本データが未入力です", MsgBoxStyle.OkOnly, "データ入力不足")
-            If Msg = 1 Then
+            If Msg = vbOK Then
                 Me.DialogResult = DialogResult.OK
                 Dim F2 As New Form2()
                 F2.ShowDialog()
@@ -178,11 +178,10 @@ Public Class Form6
                 Msg = MsgBox("締切り天端幅は+で入力です", , "締切り天端幅の入力ミス")
                 Exit Sub
             End If
-            ' Values above the soft limit are allowed once the user confirms. Msg = 7 is No, which
-            ' cancels the save.
+            ' Values above the soft limit are allowed once the user confirms. No cancels the save.
             If C(1) > 20 Then
                 Msg = MsgBox("締切り天端幅が 20ｍ 以上です[ＯＫ]ですか", MsgBoxStyle.YesNo, "締切り天端幅は適正？")
-                If Msg = 7 Then Exit Sub
+                If Msg = vbNo Then Exit Sub
             End If
         End If
 
@@ -197,7 +196,7 @@ Public Class Form6
         End If
         If C(2) > 20 Then
             Msg = MsgBox("締切りの内側と外側の水位差が 20ｍ 以上です[ＯＫ]ですか", MsgBoxStyle.YesNo, "内側と外側の水位差は適正？")
-            If Msg = 7 Then Exit Sub
+            If Msg = vbNo Then Exit Sub
         End If
 
         If IsNumeric(TextBox403.Text) = False Then
@@ -211,7 +210,7 @@ Public Class Form6
         End If
         If C(3) > 50 Then
             Msg = MsgBox("締切り先端から不透水層までの深さが 50ｍ 以上です[ＯＫ]ですか", MsgBoxStyle.YesNo, "不透水層までの深さは適正？")
-            If Msg = 7 Then Exit Sub
+            If Msg = vbNo Then Exit Sub
         End If
 
         If IsNumeric(TextBox404.Text) = False Then
@@ -225,7 +224,7 @@ Public Class Form6
         End If
         If C(4) > 50 Then
             Msg = MsgBox("河床から締切り先端までの深さが 50ｍ 以上です[ＯＫ]ですか", MsgBoxStyle.YesNo, "河床から先端までの深さは適正？")
-            If Msg = 7 Then Exit Sub
+            If Msg = vbNo Then Exit Sub
         End If
 
         If IsNumeric(TextBox405.Text) = False Then
@@ -239,7 +238,7 @@ Public Class Form6
         End If
         If C(5) > 50 Then
             Msg = MsgBox("締切り内側の水位から締切り先端までの深さが 50ｍ 以上です[ＯＫ]ですか", MsgBoxStyle.YesNo, "内側の水位から先端までの深さは適正？")
-            If Msg = 7 Then Exit Sub
+            If Msg = vbNo Then Exit Sub
         End If
 
         If IsNumeric(TextBox21.Text) = False Then
@@ -253,7 +252,7 @@ Public Class Form6
         End If
         If C(11) > 500 Then
             Msg = MsgBox("堤体延長が 500ｍ 以上です[ＯＫ]ですか", MsgBoxStyle.YesNo, "堤体延長は適正？")
-            If Msg = 7 Then Exit Sub
+            If Msg = vbNo Then Exit Sub
         End If
 
         If IsNumeric(TextBox408.Text) = False Then
@@ -279,7 +278,7 @@ Public Class Form6
         End If
         If C(10) > 3 Then
             Msg = MsgBox("排水安全率が 3 以上です[ＯＫ]ですか", MsgBoxStyle.YesNo, "排水安全率は適正？")
-            If Msg = 7 Then Exit Sub
+            If Msg = vbNo Then Exit Sub
         End If
 
         ' The copies into C(6), C(7) and C(9) are saved with the rest of C() as records 44, 45 and
@@ -291,12 +290,12 @@ Public Class Form6
         Dim hInst = GetWindowLong(Me.Handle, GWL_HINSTANCE)
         Dim dwThreadID = GetCurrentThreadId()
         ' The hook is installed for this thread only and must be in place before MsgBox runs. If
-        ' it fails (0), no confirmation box is shown and Msg keeps its previous value. No (7)
-        ' leaves the form open, unsaved.
+        ' it fails (0), no confirmation box is shown and Msg keeps its previous value. No leaves
+        ' the form open, unsaved.
         intHookProcHandle = SetWindowsHookEx(WH_CBT, HookProc, hInst, dwThreadID)
         If intHookProcHandle <> 0 Then
             Msg = MsgBox("入力終了ＯＫ", MsgBoxStyle.YesNo)
-            If Msg = 7 Then Exit Sub
+            If Msg = vbNo Then Exit Sub
         End If
 
         filenum = FreeFile()                                  'データ保存
@@ -336,7 +335,7 @@ Public Class Form6
     ''' </summary>
     Private Sub Button402_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button402.Click
         Msg = MsgBox("データ再入力", MsgBoxStyle.YesNo, "データ入力")
-        If Msg = 7 Then
+        If Msg = vbNo Then
             FileClose(filenum)
             Me.Close()
             Exit Sub
