@@ -46,7 +46,6 @@ Public Class Form5
     ''' </summary>
     Private Sub Form5_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim F2 As Form2
-        Dim path As String
 
         '通常20という設定を解像度が1024となっている事で
         '画面の表示をコントロールしていたが、今回は直で行う
@@ -111,8 +110,6 @@ Public Class Form5
         ' forces them again before saving.
         D(0) = 2
         OBI = 2
-
-        path = System.IO.Directory.GetCurrentDirectory
 
         Label1.ForeColor = System.Drawing.Color.Red
         Label1.Font = New System.Drawing.Font("MSゴシック", 20, FontStyle.Underline)
@@ -632,10 +629,7 @@ Public Class Form5
         Dim pnt5() As Point
         Dim pnt6() As Point
 
-        ' J9 copies C(0) for the Select Case.
-        J9 = C(0)
-
-        Select Case J9
+        Select Case C(0)
 
             Case 1 '基礎地盤が不透水層の場合 ここから
                 '堤体
@@ -890,15 +884,13 @@ Public Class Form5
     ''' Draws the image file at GRAPPATH at PLANX, PLANY on the caller's Graphics. The bitmap is
     ''' disposed right after drawing, so the file is not held open.
     ''' </summary>
-    Private Sub VIEW1(ByVal VI1 As System.Drawing.Graphics)
-        Dim g As System.Drawing.Graphics = VI1
+    Private Sub VIEW1(ByVal g As System.Drawing.Graphics)
         Dim bmp As New Bitmap(GRAPPATH)
 
         g.DrawImage(bmp, PLANX, PLANY)
 
         'メモリの開放
         bmp.Dispose()
-        g = Nothing
     End Sub
     Private Sub CurDrv()
         Drive = CurDir()(0)

@@ -87,7 +87,6 @@ Public Class Form6
         D(0) = 3
         OBI = 3
 
-        Dim Dire As String = IO.Directory.GetCurrentDirectory()
         Label1.ForeColor = Color.Red
         Label1.Font = New Font("MSゴシック", 20, FontStyle.Underline)                '書式指定
         ' C(0) selects single (1) or double (2) cofferdam. Any other value leaves the title empty,
@@ -438,8 +437,7 @@ Public Class Form6
         D4.CustomStartCap = New AdjustableArrowCap(8, 10, False)
         D4.CustomEndCap = New AdjustableArrowCap(8, 10, False)
         D3.CustomEndCap = New AdjustableArrowCap(8, 10, False)
-        J9 = C(0)
-        Select Case J9
+        Select Case C(0)
             Case 1
                 g.DrawRectangle(D2, 113, 22, 2, 74)                                       '矩形の描画
                 Dim p3(3) As Point

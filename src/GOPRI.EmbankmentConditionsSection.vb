@@ -11,8 +11,7 @@ Partial Public Class GOPRI
     ''' Draws the schematic cross-section "図－1" for the case in C(0) onto the given Graphics. The
     ''' half scale and millimetre unit stay set on it for whatever the caller draws next.
     ''' </summary>
-    Private Sub VIEW0(ByVal VI0 As Graphics)
-        Dim VI9 As Graphics = VI0
+    Private Sub VIEW0(ByVal VI9 As Graphics)
         XP = 0
         YP = 0
         SP = 0
@@ -63,8 +62,7 @@ Partial Public Class GOPRI
 
         ' Case 1 is an embankment on an impermeable layer. Cases 2 and 3 add a permeable layer of
         ' depth d under an impermeable or a permeable embankment. Any other value draws nothing.
-        J9 = C(0)
-        Select Case J9
+        Select Case C(0)
             Case 1
                 ' The crest runs at Y+22 from X+113 to X+133 and the base at Y+92 from X+43 to
                 ' X+203. Both slopes rise 70 over 70, so they are drawn 1:1 whatever n1 and n2
@@ -188,8 +186,6 @@ Partial Public Class GOPRI
 
         End Select
 
-        ' This only clears the local reference. The caller's Graphics is not disposed.
-        VI9 = Nothing
     End Sub
 #End Region
 

@@ -7,9 +7,7 @@ Partial Public Class GOPRI
     ''' offsets from (PLANX, PLANY); the sketch proportions are fixed and do not follow the computed
     ''' values.
     ''' </summary>
-    Private Sub VIEW3(ByVal VI3 As System.Drawing.Graphics)
-        Dim G3 As System.Drawing.Graphics
-        G3 = VI3
+    Private Sub VIEW3(ByVal G3 As System.Drawing.Graphics)
         XP = 0  ' X方向オフセット
         YP = 0  ' Y方向オフセット
         SP = 0  ' 表示スケール
@@ -22,7 +20,6 @@ Partial Public Class GOPRI
         YP = PLANY
 
 
-        Dim hatushe As System.Drawing.SolidBrush
         Dim hatubr As System.Drawing.Drawing2D.HatchBrush
         Dim plus As System.Drawing.Pen
         plus = New System.Drawing.Pen(System.Drawing.Color.Black)
@@ -63,10 +60,9 @@ Partial Public Class GOPRI
         pen3.CustomStartCap = New System.Drawing.Drawing2D.AdjustableArrowCap(8, 10, False)
         pen3.CustomEndCap = New System.Drawing.Drawing2D.AdjustableArrowCap(8, 10, False)
         pen4.CustomEndCap = New System.Drawing.Drawing2D.AdjustableArrowCap(8, 10, False)
-        J9 = C(0)
 
         ' Values of C(0) other than 1, 2 or 3 leave the page blank after the transform is set.
-        Select Case J9
+        Select Case C(0)
 
 
             ' Body on an impervious base, with the seepage line through the body.
@@ -313,9 +309,6 @@ Partial Public Class GOPRI
 
         End Select
 
-        ' This clears only the local reference. The Graphics object itself is neither disposed nor
-        ' released.
-        G3 = Nothing
 
     End Sub
 #End Region

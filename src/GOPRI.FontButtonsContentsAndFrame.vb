@@ -49,12 +49,10 @@ Partial Public Class GOPRI
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
-        Dim AA = ListBox1.SelectedItem
-
         ' Val reads only the leading digits of the first two characters, so "10 pt" gives 10, "8p"
         ' gives 8 and "100" gives 10. With no item selected, CStr(Nothing) is "" and the result is
         ' 0. Setting a NumericUpDown value outside its Minimum to Maximum throws.
-        NumericUpDown1.Value = Val(Microsoft.VisualBasic.Left(CStr(AA), 2))
+        NumericUpDown1.Value = Val(Microsoft.VisualBasic.Left(CStr(ListBox1.SelectedItem), 2))
         PageSet()
     End Sub
 

@@ -293,11 +293,8 @@ Partial Public Class GOPRI
 
         End If
 
-        ' FileClose takes an array of file numbers. Closing it here releases savefile before the
-        ' preview starts drawing.
-        Dim FILENUMS(0) As Integer
-        FILENUMS(0) = filenum
-        FileClose(FILENUMS)
+        ' Closing it here releases savefile before the preview starts drawing.
+        FileClose(filenum)
         WAKUSEN = 1
 
 

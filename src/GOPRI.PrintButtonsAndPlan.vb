@@ -260,13 +260,11 @@ Partial Public Class GOPRI
             PrintDocument19.Print()
         End If
     End Sub
-    Private Sub PLAN(ByVal PL As System.Drawing.Graphics)
-        Dim G As System.Drawing.Graphics
+    Private Sub PLAN(ByVal G As System.Drawing.Graphics)
         Dim P As Pen
         ' SSCALE is recomputed here from the current outline. WELL, CENTER and POINT reuse the
         ' SSCALE last set this way.
         Call GraphicsCALC()
-        G = PL
         P = New Pen(Color.Black)
         P.DashStyle = System.Drawing.Drawing2D.DashStyle.DashDot
         G.DrawLine(P, PLANX - 4, PLANY, PLANX + PLANX1, PLANY)
@@ -294,9 +292,6 @@ Partial Public Class GOPRI
             G.DrawLine(Pens.Black, X1, Y1, X2, Y2)
             G.DrawString(TBNO, FONTAP, Brushes.Black, X1, Y1)
         Next
-        ' This only drops the local reference. The Graphics belongs to the caller and is not
-        ' disposed here.
-        G = Nothing
     End Sub
     Private Sub GraphicsCALC()
         ' The maxima start at 0, so negative coordinates never raise them and only the positive
@@ -354,10 +349,7 @@ Partial Public Class GOPRI
         VIEWY(6) = VIEWY(5)
         VIEWY(7) = VIEWY(0) + 40
     End Sub
-    Private Sub WELL(ByVal WL As System.Drawing.Graphics)
-        Dim G As System.Drawing.Graphics
-
-        G = WL
+    Private Sub WELL(ByVal G As System.Drawing.Graphics)
         For I = 0 To D(13) - 1
             X1 = PLANX + X(1, I) * SSCALE
             Y1 = PLANY - Y(1, I) * SSCALE
@@ -377,12 +369,8 @@ Partial Public Class GOPRI
         ' The legend is placed relative to the axis end, 150 px left of it and 28 px below the X
         ' axis.
         G.DrawString("○No.XX:ウエル位置", FONTAP, Brushes.Black, PLANX + PLANX1 - 150, PLANY + 28)
-        G = Nothing
     End Sub
-    Private Sub CENTER(ByVal CE As System.Drawing.Graphics)
-        Dim G As System.Drawing.Graphics
-
-        G = CE
+    Private Sub CENTER(ByVal G As System.Drawing.Graphics)
         X1 = PLANX + Z(1) * SSCALE
         Y1 = PLANY - Z(2) * SSCALE
         ' Two 16 px diagonals form an X centred on the point.
@@ -392,12 +380,8 @@ Partial Public Class GOPRI
         ' Both pairs have to describe the same point.
         TBNO = "Ｐ：排水計画位置 (" + PR(71) + "," + PR(72) + ")"
         G.DrawString(TBNO, FONTAP, Brushes.Black, X1, Y1 - 24)
-        G = Nothing
     End Sub
-    Private Sub POINT(ByVal PT As System.Drawing.Graphics)
-        Dim G As System.Drawing.Graphics
-
-        G = PT
+    Private Sub POINT(ByVal G As System.Drawing.Graphics)
         For I = 0 To D(16) - 1
             X1 = PLANX + X(2, I) * SSCALE
             Y1 = PLANY - Y(2, I) * SSCALE
@@ -410,12 +394,8 @@ Partial Public Class GOPRI
             TBNO = "No." + Str(I + 1) + " (" + Str(X(2, I)) + "," + Str(Y(2, I)) + ")"
             G.DrawString(TBNO, FONTAP, Brushes.Black, X1 + 4, Y2)
         Next
-        G = Nothing
     End Sub
-    Private Sub SUIIHYOU(ByVal SH As System.Drawing.Graphics)
-        Dim G As System.Drawing.Graphics
-
-        G = SH
+    Private Sub SUIIHYOU(ByVal G As System.Drawing.Graphics)
         ' Rules repeat every 32 px between LINEY(1) and LINEY(2). The text rows below use the same
         ' 32 px pitch.
         For I = LINEY(1) To LINEY(2) Step 32
@@ -446,7 +426,6 @@ Partial Public Class GOPRI
         For I = LINEY(4) To LINEY(5) Step 32
             G.DrawString("ｍ", FONTAP, Brushes.Black, (LINEX(3) + LINEX(4)) / 2, I, stringFormat01)
         Next
-        G = Nothing
     End Sub
 
 End Class

@@ -10,7 +10,7 @@ Partial Public Class GOPRI
     ''' each routine must fill them before drawing. Every height here is offset by J1, which moves
     ''' the whole section vertically.
     ''' </summary>
-    Private Sub VIEW(ByVal VI As System.Drawing.Graphics)
+    Private Sub VIEW(ByVal g As System.Drawing.Graphics)
         '------------------------------------------------------------------------------
 
         VIEWX(0) = 380 : VIEWX(1) = 100 : VIEWX(2) = 180 : VIEWX(3) = 300 : VIEWX(4) = 360
@@ -19,8 +19,6 @@ Partial Public Class GOPRI
         VIEWY(0) = J1 + 400 : VIEWY(1) = J1 + 160 : VIEWY(2) = J1 + 210 : VIEWY(3) = J1 + 250 : VIEWY(4) = J1 + 300
         VIEWY(5) = J1 + 330 : VIEWY(6) = J1 + 370 : VIEWY(7) = J1 + 440
 
-        Dim g As Graphics
-        g = VI
         Dim pen1 As New System.Drawing.Pen(Color.Black)
         Dim hb As New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.BackwardDiagonal, Color.Black)
         pen1.DashStyle = System.Drawing.Drawing2D.DashStyle.DashDot
@@ -140,12 +138,9 @@ NEXT_C:
         g.DrawString("低下水位", FONTAP, Brushes.Black, VIEWX(13) + 16, VIEWY(4) - 16)
 
 
-        ' This only drops the local reference. The Graphics belongs to the caller and is not
-        ' disposed here.
-        g = Nothing
     End Sub
 
-    Private Sub WELLVIEW(ByVal WV As System.Drawing.Graphics)
+    Private Sub WELLVIEW(ByVal g As System.Drawing.Graphics)
         '------------------------------------------------------------------------------
         VIEWX(0) = 380 : VIEWX(1) = 280 : VIEWX(2) = 356 : VIEWX(3) = 300 : VIEWX(4) = 360
         VIEWX(5) = 400 : VIEWX(6) = 320 : VIEWX(7) = 404 : VIEWX(8) = 380 : VIEWX(9) = 440
@@ -154,8 +149,6 @@ NEXT_C:
         VIEWY(0) = Y5 + 220 : VIEWY(1) = Y5 + 40 : VIEWY(2) = Y5 + 60 : VIEWY(3) = Y5 + 110 : VIEWY(4) = Y5 + 155
         VIEWY(5) = Y5 + 160 : VIEWY(6) = Y5 + 40 : VIEWY(7) = Y5 + 40
 
-        Dim g As Graphics
-        g = WV
         ' With As New, each name gets its own Pen, so the two dash styles set below stay separate.
         Dim pen1, pen2 As New System.Drawing.Pen(Color.Black)
         Dim hb As New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.BackwardDiagonal, Color.Black)
@@ -224,16 +217,13 @@ NEXT_C:
         g.DrawLine(Pens.Black, VIEWX(0) - 10, VIEWY(3) + 6, VIEWX(0) + 10, VIEWY(3) + 6)
         g.DrawLine(Pens.Black, VIEWX(0) - 5, VIEWY(3) + 9, VIEWX(0) + 5, VIEWY(3) + 9)
 
-        g = Nothing
     End Sub
 
     Private Sub SENTENCE()
 
     End Sub
 
-    Private Sub VIEW1(ByVal VI1 As System.Drawing.Graphics)
-        Dim g1 As Graphics
-        g1 = VI1
+    Private Sub VIEW1(ByVal g1 As System.Drawing.Graphics)
         ' The Bitmap keeps the file open until Dispose, so dispose right after drawing. The
         ' constructor throws if GRAPPATH does not name a readable image.
         Dim b1 As New Bitmap(GRAPPATH)
@@ -241,12 +231,9 @@ NEXT_C:
         ' than the screen's appears scaled.
         g1.DrawImage(b1, PLANX, PLANY)
         b1.Dispose()
-        g1 = Nothing
     End Sub
 
-    Private Sub VIEWTEITAI(ByVal VITEI As System.Drawing.Graphics)	'定説図
-        Dim g1 As Graphics
-        g1 = VITEI
+    Private Sub VIEWTEITAI(ByVal g1 As System.Drawing.Graphics)	'定説図
         Dim b1 As New Bitmap(GRAPPATH)
         ' Reset first so the halving does not compound with a scale left by an earlier call. The
         ' scale also halves PLANX and PLANY, so a plan at PLANX = 200 lands at x = 100. The scale
@@ -255,7 +242,6 @@ NEXT_C:
         g1.ScaleTransform(0.5, 0.5)
         g1.DrawImage(b1, PLANX, PLANY)
         b1.Dispose()
-        g1 = Nothing
     End Sub
 
 

@@ -1,9 +1,8 @@
 Partial Public Class GOPRI
     Inherits System.Windows.Forms.Form
 
-    Private Sub VIEW2(ByVal VI2 As System.Drawing.Graphics)
+    Private Sub VIEW2(ByVal g As System.Drawing.Graphics)
 
-        Dim g As System.Drawing.Graphics = VI2
 
         XP = 0
         YP = 0
@@ -44,10 +43,7 @@ Partial Public Class GOPRI
         spen.CustomEndCap = spcap
         tpen.CustomEndCap = tpcap
 
-
-        J9 = C(0)
-
-        Select Case J9
+        Select Case C(0)
 
             Case 1
 
@@ -202,7 +198,6 @@ Partial Public Class GOPRI
         End Select
 
 
-        g = Nothing
 
 
     End Sub

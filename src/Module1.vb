@@ -69,7 +69,6 @@ Module Module1
     Public J5 As Integer
     Public J6 As Integer
     Public J7 As Integer
-    Public J9 As Integer
     Public JR As Integer
     Public JRP As Integer
     Public PNO As Integer
