@@ -2,9 +2,9 @@ Public Class Form13
     Public Const GWL_HINSTANCE = (-6)
     Private Const WH_CBT = 5
     Private Const HCBT_ACTIVATE = 5
-    Private Const swp_NoSize = 1
-    Private Const swp_NoZOrder = 4
-    Private Const swp_NoActivate = 16
+    Private Const SWP_NOSIZE = 1
+    Private Const SWP_NOZORDER = 4
+    Private Const SWP_NOACTIVATE = 16
     Private intHookProcHandle As Integer
     ' Kept in a field so that the delegate lives as long as the native hook that calls it.
     Private HookProc As tagCBTProc = AddressOf CBTProc
@@ -260,7 +260,7 @@ Public Class Form13
             lngLeft = CInt(DISPW / 2 - 460)
             lngTop = CInt(DISPH / 2)
 
-            SetWindowPos(wParam, IntPtr.Zero, lngLeft, lngTop, 0, 0, swp_NoActivate Or swp_NoSize Or swp_NoZOrder)
+            SetWindowPos(wParam, IntPtr.Zero, lngLeft, lngTop, 0, 0, SWP_NOACTIVATE Or SWP_NOSIZE Or SWP_NOZORDER)
 
             ' The hook is removed at the first activation, so later windows keep their own
             ' position. Returning 0 lets the activation proceed.
