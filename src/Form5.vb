@@ -112,7 +112,7 @@ Public Class Form5
         OBI = 2
 
         Label1.ForeColor = System.Drawing.Color.Red
-        Label1.Font = New System.Drawing.Font("MSゴシック", 20, FontStyle.Underline)
+        Label1.Font = New System.Drawing.Font("ＭＳ ゴシック", 20, FontStyle.Underline)
         ' C(0) selects the seepage case: 1, 2 or 3. Any other value leaves Label1 blank and draws
         ' no section.
         If C(0) = 1 Then

@@ -88,7 +88,7 @@ Public Class Form6
         OBI = 3
 
         Label1.ForeColor = Color.Red
-        Label1.Font = New Font("MSゴシック", 20, FontStyle.Underline)                '書式指定
+        Label1.Font = New Font("ＭＳ ゴシック", 20, FontStyle.Underline)                '書式指定
         ' C(0) selects single (1) or double (2) cofferdam. Any other value leaves the title empty,
         ' skips the S and TEKIYOU settings, and draws no sketch.
         If C(0) = 1 Then Label1.Text = "１重締切り "
