@@ -46,8 +46,8 @@ Partial Public Class GOPRI
 
                         Call .DrawString("   (2)　堤体浸透流量の計算", FONTAP, Brushes.Black, 116, 100)
                         ' C(45) = 0 selects the guidebook form (4k·H² / 9L1); any other value
-                        ' selects the Casagrande forms, split by angle. The same flag is tested at
-                        ' 78 and 238.
+                        ' selects the Casagrande forms, split by angle. The same flag is tested again
+                        ' in the bodies below.
                         If (C(45) = 0) Then
                             Call .DrawString("     堤体浸透流量の計算は仮設計画ガイドブック（Ⅱ）による", FONTAP, Brushes.Black, 116, 132)
                         Else
@@ -57,7 +57,7 @@ Partial Public Class GOPRI
                 End Select
             ElseIf OBI = 3 Then
                 ' The heading treats every C(0) other than 1 as a double sheet pile. The body
-                ' Select at 447 has bodies only for 1 and 2.
+                ' Select below has bodies only for 1 and 2.
                 If (C(0) = 1) Then
 
                     Call .DrawString("§2.　１重矢板締切りによる締切りの浸透排水の計算", FONTAP, Brushes.Black, 116, 100)
@@ -174,7 +174,7 @@ Partial Public Class GOPRI
                             LINE1 = CInt(.MeasureString(DAT1, FONTAP).Width)
                             ' C(24) is compared in radians against 30° (about 0.5236). Above it
                             ' the yo form is used. At exactly 30° or less the form with sin, tan
-                            ' and ａ is used. The same threshold appears at 310.
+                            ' and ａ is used. The same threshold appears again below.
                             If (C(24) > (30 * Math.PI / 180)) Then
                                 .DrawString("Ｑo ＝ k × yo × BL ", FONTAP, Brushes.Black, X5, Y5)
                                 .DrawString("＝ " & DAT101 & " × " & PR(138) & " × " & PR(119), FONTAP, Brushes.Black, X5 + LINE1, Y5 + 32)
@@ -479,7 +479,7 @@ Partial Public Class GOPRI
                                 .DrawString(DAT5, FONTAP, Brushes.Black, X5 + LINE14 + 0, Y5)
                                 Y5 = Y5 + 32
                                 ' The second fraction is centred at LINE14 + LINE9/2 + 26, and its
-                                ' bar at 413 runs from LINE14 + 34 to LINE14 + LINE9 + 16. Change
+                                ' bar runs from LINE14 + 34 to LINE14 + LINE9 + 16. Change
                                 ' these offsets together.
                                 .DrawString(DAT7, FONTAP, Brushes.Black, X5 + LINE14 + LINE9 / 2 + 26, Y5, stringFormat01)
                                 .DrawString(" + ", FONTAP, Brushes.Black, X5 + LINE14 + 12, Y5 + 10)
@@ -693,8 +693,8 @@ Partial Public Class GOPRI
                         ' The denominator is drawn as one left-aligned string at LINE3, so these
                         ' radical positions rely on the widths of its parts. The first radical
                         ' comes after " Ｓ + " (LINE5) with bar LINE7. The second comes after LINE5
-                        ' + LINE6 with bar LINE8. Editing the literal at 589 moves the ticks out
-                        ' of place.
+                        ' + LINE6 with bar LINE8. Editing the denominator's literal moves the ticks
+                        ' out of place.
                         .DrawLine(Pens.Black, X6 + LINE3 + LINE5, Y5 + 31, X6 + LINE3 + LINE5 + 4, Y5 + 34)
                         .DrawLine(Pens.Black, X6 + LINE3 + LINE5 + 4, Y5 + 34, X6 + LINE3 + LINE5 + 8, Y5 + 20)
                         .DrawLine(Pens.Black, X6 + LINE3 + LINE5 + 8, Y5 + 20, X6 + LINE3 + LINE5 + LINE7 + 0, Y5 + 20)
