@@ -13,10 +13,6 @@ Partial Public Class GOPRI
     ''' </summary>
     Dim PPrintSetting As New PageSettings()
 
-    ''' <summary>
-    ''' These Integer fields hold 0 until code assigns them, so any layout drawn before assignment
-    ''' lands at the origin.
-    ''' </summary>
     Dim AXXX As Integer
     Dim AYYY As Integer
     Dim BXXX As Integer
@@ -38,10 +34,6 @@ Partial Public Class GOPRI
     Dim stringFormat01 As New StringFormat
     Dim stringFormat02 As New StringFormat
     Dim stringFormat03 As New StringFormat
-    ''' <summary>
-    ''' Font fields stay Nothing until assigned, and Graphics.DrawString throws if it is handed a
-    ''' Nothing font.
-    ''' </summary>
     Dim FONTST As Font
     Dim FONTAP As Font
     Dim FONTMP As Font
@@ -54,39 +46,22 @@ Partial Public Class GOPRI
     Dim NXXA As Integer
     Dim NXXB As Integer
 
-    ''' <summary>
-    ''' InitializeComponent must run before anything touches a control, because every WithEvents
-    ''' field below is Nothing until then.
-    ''' </summary>
     Public Sub New()
         InitializeComponent()
     End Sub
 
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' components is Nothing when the designer created no container-owned component, so the
-        ' check avoids a NullReferenceException. When disposing is False the call comes from the
-        ' finalizer, and managed objects must not be touched.
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
         End If
-        ' The base call runs last so the form's handle and child controls are released after the
-        ' components they may depend on.
         MyBase.Dispose(disposing)
     End Sub
 
     'Windows フォーム デザイナで必要です。
     Private components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' WithEvents lets Handles clauses attach to whatever instance the field holds, so assigning a
-    ''' new object to one of these fields moves its handlers to the new object.
-    ''' </summary>
     Friend WithEvents PrintPreviewControl1 As System.Windows.Forms.PrintPreviewControl
-    ''' <summary>
-    ''' Each PrintDocument raises its own PrintPage events, so one document's page counter and
-    ''' layout never affect another's.
-    ''' </summary>
     Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
     Friend WithEvents PageSetupDialog1 As System.Windows.Forms.PageSetupDialog
     Friend WithEvents PrintDocument2 As System.Drawing.Printing.PrintDocument
@@ -95,10 +70,6 @@ Partial Public Class GOPRI
     Friend WithEvents Button3 As System.Windows.Forms.Button
     Friend WithEvents Button5 As System.Windows.Forms.Button
     Friend WithEvents ComboBox6 As System.Windows.Forms.ComboBox
-    ''' <summary>
-    ''' NumericUpDown.Value is a Decimal, so storing it in the Integer fields above needs a
-    ''' conversion that rounds.
-    ''' </summary>
     Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents TextBox0001 As System.Windows.Forms.TextBox
