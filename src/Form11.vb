@@ -275,8 +275,8 @@ Partial Public Class Form11
         If nCode = HCBT_ACTIVATE Then
             ' For a 1920x1080 screen, X = 960 - 600 = 360 and Y = 540. Size and Z order are kept
             ' and the window is not activated.
-            X = CInt(DISPW / 2 - 600)
-            Y = CInt(DISPH / 2)
+            X = DISPW / 2 - 600
+            Y = DISPH / 2
             SetWindowPos(wParam, IntPtr.Zero, X, Y, 0, 0, SWP_NOSIZE Or SWP_NOZORDER Or SWP_NOACTIVATE)
             UnhookWindowsHookEx(intHookProcHandle)
         End If

@@ -257,8 +257,8 @@ Public Class Form13
 
             ' Puts the box left of the screen centre, keeping its size, stacking order and focus.
             ' On a 1920x1080 screen: left = 960 - 460 = 500, top = 540.
-            lngLeft = CInt(DISPW / 2 - 460)
-            lngTop = CInt(DISPH / 2)
+            lngLeft = DISPW / 2 - 460
+            lngTop = DISPH / 2
 
             SetWindowPos(wParam, IntPtr.Zero, lngLeft, lngTop, 0, 0, SWP_NOACTIVATE Or SWP_NOSIZE Or SWP_NOZORDER)
 
