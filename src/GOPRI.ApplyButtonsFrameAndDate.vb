@@ -257,9 +257,9 @@ Partial Public Class GOPRI
             Next
         End With
     End Sub
-    Private Sub DateTime(ByVal DT As Graphics)
+    Private Sub PageDate(ByVal PD As Graphics)
         Dim DTyyyy As String
-        With DT
+        With PD
             Dim POST(9) As Integer
             '日時
             If (CheckBoxAS.Checked) Then

@@ -12,7 +12,7 @@ Partial Public Class GOPRI
         ' yields this single page.
         PNO = PNO + 1
         PrintArea(e.Graphics)
-        DateTime(e.Graphics)
+        PageDate(e.Graphics)
         PageNumber(e.Graphics)
         PageFooter(e.Graphics)
         ' Coordinates are in the Graphics' current page units. If PageUnit is left at the printing

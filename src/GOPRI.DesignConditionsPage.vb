@@ -47,7 +47,7 @@ Partial Public Class GOPRI
             ' The frame, date, page number and footer are drawn first, so the body text below is
             ' painted over them.
             Call PrintArea(e.Graphics)
-            Call DateTime(e.Graphics)
+            Call PageDate(e.Graphics)
             Call PageNumber(e.Graphics)
             Call PageFooter(e.Graphics)
 

@@ -15,7 +15,7 @@ Partial Public Class GOPRI
         ' Incremented before the header helpers run, so they see this page's number.
         PNO = PNO + 1
         Call PrintArea(e.Graphics)
-        Call DateTime(e.Graphics)
+        Call PageDate(e.Graphics)
         Call PageNumber(e.Graphics)
         Call PageFooter(e.Graphics)      'フッタ印刷
         With e.Graphics
@@ -225,7 +225,7 @@ Partial Public Class GOPRI
     Private Sub PrintDocument23_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument23.PrintPage
         PNO = PNO + 1
         Call PrintArea(e.Graphics)
-        Call DateTime(e.Graphics)
+        Call PageDate(e.Graphics)
         Call PageNumber(e.Graphics)
         Call PageFooter(e.Graphics)      'フッタ印刷
         With e.Graphics

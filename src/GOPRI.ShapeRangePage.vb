@@ -14,7 +14,7 @@ Partial Public Class GOPRI
         'ページ罫線
         PrintArea(e.Graphics)
         '日付印字
-        DateTime(e.Graphics)
+        PageDate(e.Graphics)
         '頁数印字
         PageNumber(e.Graphics)
         'ページフッダー

@@ -9,7 +9,7 @@ Partial Public Class GOPRI
         '　用紙の印刷可能な範囲　---------------------------------------------
         PrintArea(e.Graphics)
         '　計算期日  -----------------------------
-        DateTime(e.Graphics)
+        PageDate(e.Graphics)
         '  ページ表示  --------------------------------
         PageNumber(e.Graphics)
         '  フッター表示  --------------------------------
