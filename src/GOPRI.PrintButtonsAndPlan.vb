@@ -1,9 +1,15 @@
 Partial Public Class GOPRI
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        ' Mono's preview leaves its own print controller on a document it has shown.
+    ''' <summary>
+    ''' Mono's preview leaves its own print controller on a document it has shown, so every page
+    ''' gets the printer's controller back before it prints.
+    ''' </summary>
+    Private Sub RestorePrintControllers()
         For Each PAGE As Printing.PrintDocument In {PrintDocument1, PrintDocument2, PrintDocument3, PrintDocument5, PrintDocument6, PrintDocument7, PrintDocument19, PrintDocument23} : PAGE.PrintController = New Printing.StandardPrintController : Next
+    End Sub
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        RestorePrintControllers()
         If OBI = 0 Or OBI = 1 Then
             ' The chosen page number minus one picks the page; which document prints at each
             ' position depends on OBI and C(0). A value past the last case matches nothing, so
@@ -209,8 +215,7 @@ Partial Public Class GOPRI
         End If
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' Mono's preview leaves its own print controller on a document it has shown.
-        For Each PAGE As Printing.PrintDocument In {PrintDocument1, PrintDocument2, PrintDocument3, PrintDocument5, PrintDocument6, PrintDocument7, PrintDocument19, PrintDocument23} : PAGE.PrintController = New Printing.StandardPrintController : Next
+        RestorePrintControllers()
         Try
             BPNON = 1
             PrintDocument1.Print()
